@@ -40,6 +40,19 @@ Partial Public Class frmClientesConDeuda
     Friend WithEvents grid_Deudas As System.Windows.Forms.DataGridView
 
 #Region "Redimensionar"
+    ' The form's size is the baseline for the first resize or maximize.
+    Private Sub CargarTamañoForm()
+        ancho_formulario_diseñador = Me.Width
+        alto_formulario_diseñador = Me.Height
+    End Sub
+
+    ' Centres each control of the container horizontally.
+    Private Sub CentrarObjetosEnContenedor(ByVal contenedor As Control)
+        For Each control As Control In contenedor.Controls
+            control.Left = (contenedor.ClientSize.Width - control.Width) \ 2
+        Next
+    End Sub
+
     'redimensionar formulario
     Private Sub frmClientesConDeuda_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
         ' Captured before the drag changes anything, so ResizeEnd still knows the size the user
@@ -59,7 +72,7 @@ Partial Public Class frmClientesConDeuda
         Me.Width = ancho_formulario_diseñador
         Me.Height = alto_formulario_diseñador
 
-        Call CambiarTamaño(Me, ancho_formulario_diseñador, alto_formulario_diseñador, tmp_ancho, tmp_alto, TamañoResolucion)
+        Call Me.tamaño.CambiarTamaño(Me, ancho_formulario_diseñador, alto_formulario_diseñador, tmp_ancho, tmp_alto, TamañoResolucion)
 
         ' Refreshed from whatever size the form ends up with, so the next resize compares against
         ' that rather than the earlier baseline.
@@ -76,7 +89,7 @@ Partial Public Class frmClientesConDeuda
             Me.Width = ancho_formulario_diseñador
             Me.Height = alto_formulario_diseñador
             ' The same steps as ResizeEnd, but passing ESMAXIMIZADO instead of TamañoResolucion.
-            Call CambiarTamaño(Me, ancho_formulario_diseñador, alto_formulario_diseñador, tmp_ancho, tmp_alto, ESMAXIMIZADO)
+            Call Me.tamaño.CambiarTamaño(Me, ancho_formulario_diseñador, alto_formulario_diseñador, tmp_ancho, tmp_alto, ESMAXIMIZADO)
             ancho_formulario_diseñador = Me.Width
             alto_formulario_diseñador = Me.Height
         End If
@@ -138,8 +151,8 @@ Partial Public Class frmClientesConDeuda
 
     Private Sub fr_Zoom2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom2.Click
         ' The colour index is advanced before repainting, so each click applies the next scheme.
-        Me.colorear.AumentarIndicecol()
-        Me.colorear.ColorearFormulario(Me)
+        Me.color.AumentarIndicecol()
+        Me.color.ColorearFormulario(Me)
     End Sub
 
     Private Sub fr_Zoom3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom3.Click

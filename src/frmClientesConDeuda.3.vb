@@ -45,9 +45,14 @@ Partial Class frmClientesConDeuda
     Friend WithEvents Label1 As Label
     Friend WithEvents cmdVerTodos As Button
 
+    Dim migrarMotivos As String
+    Dim migrarCobros As String
+    Dim maxContador As Integer
+    Dim puedeVerTodos As Boolean
+
     Sub CargarDatosIniciales()
         Dim drquery As DataTableReader
-        drquery = bd.ConsultaBD_DataTableReader(cmd.idiomasSQL(4737))
+        drquery = conexBD.ConsultaBD_DataTableReader(cmd.idiomasSQL(4737))
         ' Only the first row is used. With no row, maxContador and puedeVerTodos keep whatever
         ' values they already had.
         If drquery.Read() Then

@@ -12,7 +12,7 @@ Partial Public Class frmClientesConDeuda
     Private Shared frmInstance As frmClientesConDeuda
     Dim IdClienteDeuda As Long
     Dim IdVentaOriginal As Long
-    Dim cSource As BindingSource
+    Dim cSource As New BindingSource
     Dim IdDeudaSeleccionada As Long
     Dim ValorTotalProducto As Double
     Dim origen As String
@@ -26,7 +26,7 @@ Partial Public Class frmClientesConDeuda
     ''' </summary>
     Private Sub frmClientesConDeuda_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         'Cerrar el formulario 
-        frmInstance = Nothing
+        MyInstance = Nothing
     End Sub
 
     Private Sub frmClientesConDeuda_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -36,7 +36,7 @@ Partial Public Class frmClientesConDeuda
         CentrarObjetosEnContenedor(Frame4)
 
         'Analizar si viene del MENU: PRINCIPAL o CLIENTES.
-        Dim cBD_Local = cBD_Locales.ConsultaBD_DataTableReader("Select * From Parametro_Inicio Where Id_Param=" & enumOrigenMenu_vieneDe & "")
+        Dim cBD_Local = conexBD.ConsultaBD_DataTableReader("Select * From Parametro_Inicio Where Id_Param=" & enumOrigenMenu_vieneDe & "")
         ' If the parameter row is missing, origen stays unset.
         If cBD_Local.Read Then
             origen = cBD_Local.Item("Valor")
@@ -68,7 +68,7 @@ Partial Public Class frmClientesConDeuda
         SelStrCommand += ";"
 
 
-        Dim cBD_Local = cBD_Locales.ConsultaBD_DataTable(SelStrCommand)
+        Dim cBD_Local = conexBD.ConsultaBD_DataTable(SelStrCommand)
 
         cBD_Local.TableName = "Configuration"
 
@@ -81,8 +81,8 @@ Partial Public Class frmClientesConDeuda
             ' and hidden, so cancelled or mistaken debts stop showing.
             If row.Cells("Valor_Total").Value = 0 Then
                 'Agregar 20/02/2023 evitar visualizar deudas equivocadas, anuladas o canceladas false!.
-                cBD_Locales.Update_BD_Local("Deuda_Pagos", "Estado", IdUsuario, cfgControlDeudasClientesRepartidos, "Id_Pago=" & row.Cells("num_pago").Value, False, "", "", "", BaseDatos_MAX)
-                row.Visible = False
+                conexBD.Update_BD_Local("Deuda_Pagos", "Estado", IdUsuario, cfgControlDeudasClientesRepartidos, "Id_Pago=" & row.Cells("num_pago").Value, False, "", "", "", BaseDatos_MAX)
+                OcultarFila(row)
             End If
 
             ' Rows already hidden above were closed once, so they are skipped here.
@@ -91,13 +91,25 @@ Partial Public Class frmClientesConDeuda
                 If Not IsDBNull(row.Cells("Abono").Value) Then
                     'Agregar 20/02/2023 evitar visualizar deudas equivocadas, anuladas o canceladas false!.
                     If row.Cells("Abono").Value >= row.Cells("Valor_Total").Value Then
-                        cBD_Locales.Update_BD_Local("Deuda_Pagos", "Estado", IdUsuario, cfgControlDeudasClientesRepartidos, "Id_Pago=" & row.Cells("num_pago").Value, False, "", "", "", BaseDatos_MAX)
-                        row.Visible = False
+                        conexBD.Update_BD_Local("Deuda_Pagos", "Estado", IdUsuario, cfgControlDeudasClientesRepartidos, "Id_Pago=" & row.Cells("num_pago").Value, False, "", "", "", BaseDatos_MAX)
+                        OcultarFila(row)
                     End If
                 End If
             End If
 
         Next
+    End Sub
+
+    ' The row at the binding's position cannot be hidden, so the position first moves to another
+    ' row that is still shown.
+    Private Sub OcultarFila(ByVal fila As DataGridViewRow)
+        Dim posicion = CType(BindingContext(grid_Deudas.DataSource), CurrencyManager)
+        If posicion.Position = fila.Index Then
+            For Each otra As DataGridViewRow In grid_Deudas.Rows
+                If otra.Visible AndAlso otra.Index <> fila.Index Then posicion.Position = otra.Index : Exit For
+            Next
+        End If
+        fila.Visible = False
     End Sub
 
     Private Sub grid_Deudas_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_Deudas.CellClick

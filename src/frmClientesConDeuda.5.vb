@@ -8,6 +8,11 @@ Partial Public Class frmClientesConDeuda
     Inherits Form
 
 
+    ' Runs the statement on the screen's database.
+    Private Sub Insert_BD_Local(ByVal tabla As String, ByVal valores As String, ByVal campo As String, ByVal fichero As Boolean, ByVal extra As String)
+        Me.conexBD.Insert_BD_Local(tabla, valores, campo, fichero, extra)
+    End Sub
+
     Public Sub PasarABDNueva(ByVal numventa As Long, ByVal esboleta As Boolean)
         Dim bd As String
         bd = "ElProgreso.accdb"

@@ -33,10 +33,22 @@ Partial Public Class frmClientesConDeuda
         ' comma included. With an empty grid the length becomes negative and Mid throws.
         cadena_codFacturas = Mid(cadena_codFacturas, 5, cadena_codFacturas.Length - 4)
         txSql = ct_txSql_cobros_motivo + cadena_codFacturas + ct_txSql_end
-        Dim tabla = _buscadoBD.ConsultaBD_DataTable(txSql)
+        Dim tabla = conexBD.ConsultaBD_DataTable(txSql)
         tabla.TableName = "Tabla_Cobros"
         grid_Motivos.DataSource = tabla
     End Sub
+    Private Sub Cargar_Motivos_de_deudas(ByVal fila As DataGridViewRow)
+        Throw New NotImplementedException()
+    End Sub
+
+    Private Sub cargar_vendedores()
+        Throw New NotImplementedException()
+    End Sub
+
+    Private Sub verDeuda_Pagada_items_Conmenu()
+        Throw New NotImplementedException()
+    End Sub
+
     ' Carga pagos del Cliente
     Private Sub cargarPagosRGVCliente()
         '' Carga datos del Motivo
@@ -56,7 +68,7 @@ Partial Public Class frmClientesConDeuda
             txSql = txSql + ct_txSql_cobros_cliente_end_parte1 + gb_filtrar_cob_motivo + ct_txSql_cobros_cliente_end_parte2 + gb_filtrar_cob_motivo + ct_txSql_cobros_cliente_end_parte3 + gb_filtrar_cob_motivo + ct_txSql_cobros_cliente_end_parte4
         End If
 
-        Dim tabla = _buscadoBD.ConsultaBD_DataTable(txSql)
+        Dim tabla = conexBD.ConsultaBD_DataTable(txSql)
         tabla.TableName = "Tabla_Cobros_2"
         gridPagos.DataSource = tabla
     End Sub
@@ -65,13 +77,13 @@ Partial Public Class frmClientesConDeuda
         Dim siyalodebe As Boolean = False
         ' valorDeuda is only written when a row is read, so callers must pass it in already set to
         ' 0.
-        Dim myLector = _buscadoBD.ConsultaBD_DataTableReader(ct_txSql_total_cobros_cod_cliente + CStr(codcliente) + ct_txSql_total_cobros_cod_cliente_end)
+        Dim myLector = conexBD.ConsultaBD_DataTableReader(ct_txSql_total_cobros_cod_cliente + CStr(codcliente) + ct_txSql_total_cobros_cod_cliente_end)
         If myLector.Read Then
             valorDeuda = IIf(IsDBNull(myLector(ct_titulo_importe)), 0, myLector(ct_titulo_importe))
         End If
         ' Payments are only subtracted when there is a positive total. A null sum counts as 0.
         If valorDeuda > 0 Then
-            myLector = _buscadoBD.ConsultaBD_DataTableReader(ct_txSql_total_cobros_cod_cliente_2_v1 _
+            myLector = conexBD.ConsultaBD_DataTableReader(ct_txSql_total_cobros_cod_cliente_2_v1 _
                                                              + CStr(codcliente) + ct_txSql_total_cobros_cod_cliente_2_end_v1)
             If myLector.Read Then
                 Dim pagado As Double = IIf(IsDBNull(myLector(ct_titulo_importe)), 0, myLector(ct_titulo_importe))
@@ -93,7 +105,7 @@ Partial Public Class frmClientesConDeuda
         ' is cleared.
         If dobleclick_cobro_ok Then
             dobleclick_cobro_ok = False
-            CargarDeudasClientes()
+            CargarDeudas()
         End If
         Dim numCasosFiltrados = Filtrar_DataGridView("", ct_titulo_apellidos_y_nombre, grid_Deudas)
     End Sub
@@ -125,7 +137,7 @@ Partial Public Class frmClientesConDeuda
             cmdModificarDeuda.Visible = False
             cmdEliminarDeuda.Visible = False
             cmdVerTodos_Click(sender, EventArgs.Empty)
-            CargarDeudasClientes()
+            CargarDeudas()
         End If
 
 
@@ -156,7 +168,7 @@ Partial Public Class frmClientesConDeuda
     End Sub
 
     Private Sub txtImporteNuevo_GotFocus(sender As Object, e As EventArgs) Handles txtImporteNuevo.GotFocus
-        txtImporteNuevo.BackColor = cdatos.ObtenerColor_Foco
+        txtImporteNuevo.BackColor = color.ObtenerColor_Foco
         ' Selecting everything lets typing replace the suggested amount.
         txtImporteNuevo.SelectAll()
     End Sub
@@ -168,7 +180,7 @@ Partial Public Class frmClientesConDeuda
     End Sub
 
     Private Sub txtImporteNuevo_LostFocus(sender As Object, e As EventArgs) Handles txtImporteNuevo.LostFocus
-        txtImporteNuevo.BackColor = cdatos.ObtenercolorTextBox
+        txtImporteNuevo.BackColor = color.ObtenercolorTextBox
     End Sub
 
 End Class

@@ -55,19 +55,19 @@ Partial Public Class frmClientesConDeuda
                             strInsertIncidencia &= DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 96)
                             strInsertIncidencia &= DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 97) & strNombreClienteConDeuda & "."
 
-                            BDLocal.Insert_BD_Local("Incidencias", strInsertIncidencia, campo_G_C_B_D_E_D, FicheroGBDSrvFac, "")
+                            conexBD.Insert_BD_Local("Incidencias", strInsertIncidencia, campo_G_C_B_D_E_D, FicheroGBDSrvFac, "")
 
-                            RefrescarGridDeudas()
+                            CargarDeudas()
 
-                            BDLocal.GenerarIncidencia("Caja", "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 87), CLng(DatosEmpleados.Cod_Empleado), DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 91) & CStr(dblImportePagado))
+                            conexBD.GenerarIncidencia("Caja", "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 87), CLng(DatosEmpleados.Cod_Empleado), DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 91) & CStr(dblImportePagado))
                         Else
-                            BDLocal.Update_BD_Local("Deudas", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 95) & txtImporteNuevo.Text & ".", campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), False, CStr(0), "", "", CLng(DatosEmpleados.Cod_Empleado))
+                            conexBD.Update_BD_Local("Deudas", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 95) & txtImporteNuevo.Text & ".", campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), False, CStr(0), "", "", CLng(DatosEmpleados.Cod_Empleado))
                         End If
                     Else
-                        BDLocal.Delete_BD_Local("Deudas", campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente))
-                        BDLocal.GenerarIncidencia("Deudas", "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 103), CLng(DatosEmpleados.Cod_Empleado), "")
+                        conexBD.Delete_BD_Local("Deudas", campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente))
+                        conexBD.GenerarIncidencia("Deudas", "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 103), CLng(DatosEmpleados.Cod_Empleado), "")
 
-                        BDLocal.GenerarIncidencia("Caja", "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 104), CLng(DatosEmpleados.Cod_Empleado), DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 111) & txtImporte.Text)
+                        conexBD.GenerarIncidencia("Caja", "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 104), CLng(DatosEmpleados.Cod_Empleado), DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 111) & txtImporte.Text)
                     End If
                     If Me.blnDeshacer Then
                         Deshacer()
@@ -81,6 +81,22 @@ Partial Public Class frmClientesConDeuda
             End If
         End If
     End Sub
+    Private Sub Deshacer()
+        Throw New NotImplementedException()
+    End Sub
+
+    Private Sub MostrarPanelDetalle(ByVal sender As Object, ByVal texto As String)
+        Throw New NotImplementedException()
+    End Sub
+
+    Private Sub MostrarPanelDetalleHuecoGrid()
+        Throw New NotImplementedException()
+    End Sub
+
+    Private Sub CargarConfiguracionImpresora()
+        Throw New NotImplementedException()
+    End Sub
+
     Private Sub QueHacerEliminarImporte(sender As Object, e As EventArgs) Handles cmdEliminarDeuda.Click
         frModificarImporte.Location = frDeudas.Location
         frModificarImporte.Visible = True
@@ -117,7 +133,7 @@ Partial Public Class frmClientesConDeuda
         strSELECTCaja = DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 73) & Nombre_Organizacion & NBDAE &
                             DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 105)
 
-        Dim tblrCaja = BDLocal.ConsultaBD_DataTableReader(strSELECTCaja)
+        Dim tblrCaja = conexBD.ConsultaBD_DataTableReader(strSELECTCaja)
         If tblrCaja.Read Then
         Else
             Dim DatosEmpleados As Tabla_Empleados = PreguntarSiYOResponsableUsuario()
@@ -132,14 +148,14 @@ Partial Public Class frmClientesConDeuda
                     RowActual.Cells(CFecha).Value & DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 101) &
                     Replace(CStr(RowActual.Cells(TextosCuadrosDeDialogo(TD_ClientesConDeuda, 21)).Value), CPunto, CIrTml)
 
-                BDLocal.Delete_BD_Local("Caja", campo_G_C_B_D_E_D, FicheroGBDSrvFac, strValorCondiciones) 'anula BD
-                BDLocal.GenerarIncidencia("Incidencias", strValorCondiciones, "", "", CStr(0), CLng(DatosEmpleados.Cod_Empleado), "")
+                conexBD.Delete_BD_Local("Caja", campo_G_C_B_D_E_D, FicheroGBDSrvFac, strValorCondiciones) 'anula BD
+                conexBD.GenerarIncidencia("Incidencias", strValorCondiciones, "", "", CStr(0), CLng(DatosEmpleados.Cod_Empleado), "")
 
-                BDLocal.Update_BD_Local("Deudas",
+                conexBD.Update_BD_Local("Deudas",
                                          DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 109),
                                          campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), False, "", "", "", 0)
 
-                RefrescarGridDeudas()
+                CargarDeudas()
             End If
         End If
     End Sub
@@ -165,7 +181,7 @@ Partial Public Class frmClientesConDeuda
             Dim strTotalprovisional2 As String = FormatNumber(0, NumDecimales,
                                                               TriState.True, TriState.False, TriState.False)
 
-            Dim Imprimir As New Ticket.Imprimir(BDLocal, DirIdioma, NumDecimales)
+            Dim Imprimir As New Ticket.Imprimir(conexBD, DirIdioma, NumDecimales)
 
             Dim strTotalAnterior As String = dblPendientePago - CType(txtPendientePago.Text, Double)
 
@@ -178,14 +194,14 @@ Partial Public Class frmClientesConDeuda
         Dim strSELECTCaja As String
         strSELECTCaja = DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 73) & Nombre_Organizacion & NBDAE &
                         DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 110)
-        Dim tblrCaja = BDLocal.ConsultaBD_DataTableReader(strSELECTCaja)
+        Dim tblrCaja = conexBD.ConsultaBD_DataTableReader(strSELECTCaja)
         If tblrCaja.Read Then
         Else
             Dim Punto As Point = New Point(Me.Left + frHijo.Left + frPagos.Left + 0, Me.Top + frHijo.Top + frPagos.Top + 0)
             Dim Tamaño As Size = New Size(frPagos.Width, Me.Height - Punto.Y - 0)
             Dim frmDetalle As New frmModificarDetallePago(Punto, Tamaño, RowActual)
             If frmDetalle.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                RefrescarGridDeudas()
+                CargarDeudas()
                 If Me.blnDeshacer Then
                     Deshacer()
                 Else

@@ -109,7 +109,8 @@ Partial Public Class frmClientesConDeuda
         End If
 
         ' A codCliente of zero or less leaves out the client filter, so every client's paid
-        ' invoices are listed.
+        ' invoices are listed. It is the account number of the customer selected in the list.
+        Dim codCliente As Long = If(IdVentaOriginal > 0, Val(GLOBALES.oData.ConsultaBD_DataTable("SELECT cta_contable FROM Clientes WHERE id_Cliente = ?", IdVentaOriginal).Rows(0)(0).ToString), 0)
         If codCliente > 0 Then strsql = strsql & " AND facturas.cta_cliente = " & codCliente
 
         strsql &= " ORDER BY facturas.fecha DESC"

@@ -20,6 +20,18 @@ Partial Public Class frmClientesConDeuda
     Private _tot_caja As Double = My.Settings.tot_acepta_caja
     Private ultimaCuentaFacturada As String = ""
     Private Usuario_autoriza1 As Boolean = (My.Settings.Usuario_confirma <> 0)
+    Private conex As OleDbConnection
+    Private conexBD As Utilidades.ConexionBD
+    Private discoBD As String
+    Private ProcBD As String
+    Private tabla As String
+    Private tamaño As Utilidades.Redimensionar
+    Private idiomaTrad As String
+    Private BaseDatos As String
+    Private traduce As Utilidades.Idiomas
+    Private conn_proveedores As OleDbConnection
+    Private colorLetra As Color
+    Private colorBorde As Color
 
     Friend WithEvents cmd_Salir As System.Windows.Forms.Button
 
@@ -28,6 +40,7 @@ Partial Public Class frmClientesConDeuda
     Public Sub New(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Utilidades.Redimensionar, ByVal idiomaTrad As String, ByVal clienteCaja As Long)
         ' ---- Inicia el proceso de creación del formulario ----
         MyBase.New()
+        InitializeComponent()
 
         'añado la conexion que me pasan
         Me.conex = conexion
@@ -75,6 +88,7 @@ Partial Public Class frmClientesConDeuda
     Public Sub New()
         ' ---- Inicia el proceso de creación del formulario ----
         MyBase.New()
+        InitializeComponent()
 
         ' Fills discoBD and ProcBD by reference; the size, colour and tabla steps below depend on
         ' them.
@@ -124,6 +138,12 @@ Partial Public Class frmClientesConDeuda
             Return MyInstance
         End Get
     End Property
+    ' The view of the invoice table in use; with electronic invoicing, only the invoices sent.
+    Private Sub CrearVista()
+        Me.conexBD.Ejecutar("DROP VIEW IF EXISTS Vista_Facturas")
+        Me.conexBD.Ejecutar("CREATE VIEW Vista_Facturas AS SELECT * FROM " & Me._selecciones & If(Me.tieneFactElect, " WHERE SN = 'S'", ""))
+    End Sub
+
     Sub lanzarPrincipal()
 
         CrearVista()

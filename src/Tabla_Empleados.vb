@@ -1,0 +1,5 @@
+' An employee, as frmEmpleados returns the chosen one.
+Public Class Tabla_Empleados
+    Public Property Cod_Empleado As Long
+    Public Property Nombre As String
+End Class
