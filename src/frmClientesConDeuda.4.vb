@@ -148,7 +148,7 @@ Partial Public Class frmClientesConDeuda
             lblNomCliente.Text = grid_Deudas.Rows(e.RowIndex).Cells("cliente").Value
             ' IdVentaOriginal holds the customer id, which the filter below uses.
             IdVentaOriginal = grid_Deudas.Rows(e.RowIndex).Cells("Id_Cliente").Value
-            IdClienteDeuda = grid_Deudas.Rows(e.RowIndex).Cells("Id_CtaCteCab").Value
+            IdClienteDeuda = grid_Deudas.Rows(e.RowIndex).Cells("Deuda").Value
 
             'Cargar datos del Grid de Deudas, en el COMBO de Motivos
             Call Cargar_Motivos_de_deudas(grid_Deudas.Rows(e.RowIndex))

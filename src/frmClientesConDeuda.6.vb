@@ -29,24 +29,35 @@ Partial Public Class frmClientesConDeuda
             cadena_codFacturas = cadena_codFacturas & fila.Cells(ct_titulo_num_factura).Value & ","
         Next
 
-        ' Mid is 1-based, so this drops the first four characters and keeps the rest, trailing
-        ' comma included. With an empty grid the length becomes negative and Mid throws.
-        cadena_codFacturas = Mid(cadena_codFacturas, 5, cadena_codFacturas.Length - 4)
+        ' The list keeps its trailing comma, which ct_txSql_end closes.
         txSql = ct_txSql_cobros_motivo + cadena_codFacturas + ct_txSql_end
         Dim tabla = conexBD.ConsultaBD_DataTable(txSql)
         tabla.TableName = "Tabla_Cobros"
         grid_Motivos.DataSource = tabla
     End Sub
+    ' Keeps the selected debt for the payment, change and ticket steps, and loads the motives of
+    ' the listed debts.
     Private Sub Cargar_Motivos_de_deudas(ByVal fila As DataGridViewRow)
-        Throw New NotImplementedException()
+        cliente_cobro_cod = fila.Cells("Id_Cliente").Value
+        lngCodigoCliente = cliente_cobro_cod
+        factura_cobro_num = fila.Cells(ct_titulo_num_factura).Value
+        lngCuentaContCliente = factura_cobro_num
+        factura_cobro_motivo = fila.Cells("Num_Pago").Value
+        strNombreClienteConDeuda = fila.Cells(ct_titulo_nombre).Value
+        strSerieCuentaCliente = "0"
+        cargarPagosRGVfacturaCliente()
     End Sub
 
+    ' This screen has no sellers' list of its own: the payments and motives queries bring the
+    ' employees' names, and frmEmpleados lists them when one must be chosen.
     Private Sub cargar_vendedores()
-        Throw New NotImplementedException()
     End Sub
 
+    ' The payments panel of the selected debt and what the customer still owes.
     Private Sub verDeuda_Pagada_items_Conmenu()
-        Throw New NotImplementedException()
+        cargarPagosRGVCliente()
+        pendiente_cobro_cliente = CDbl(txtPendientePago.Text)
+        dblPendientePago = pendiente_cobro_cliente
     End Sub
 
     ' Carga pagos del Cliente
