@@ -98,7 +98,15 @@ Partial Public Class frmClientesConDeuda
             End If
 
         Next
+        ' A search or selection rebuilds the rows, which would show the closed ones again: the
+        ' list is read anew without them.
+        If filasCerradas Then
+            filasCerradas = False
+            CargarDeudas()
+        End If
     End Sub
+
+    Private filasCerradas As Boolean
 
     ' The row at the binding's position cannot be hidden, so the position first moves to another
     ' row that is still shown.
@@ -110,6 +118,7 @@ Partial Public Class frmClientesConDeuda
             Next
         End If
         fila.Visible = False
+        filasCerradas = True
     End Sub
 
     Private Sub grid_Deudas_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_Deudas.CellClick
