@@ -62,7 +62,7 @@ Public Module GLOBALES
     Public DatosConfiguracionEmpresa As String = ""
     Public CabeceraTKT As String = ""
     Public PieTKT As String = ""
-    Public TextoPanelDetalle As String = ""
+    Public TextoPanelDetalle As String = "PAGOS REALIZADOS"
     Public DirIdioma As String = ""
 
     ' The screen's dialog-text catalogue in the current language.

@@ -45,6 +45,7 @@ Partial Public Class frmClientesConDeuda
         factura_cobro_motivo = fila.Cells("Num_Pago").Value
         strNombreClienteConDeuda = fila.Cells(ct_titulo_nombre).Value
         strSerieCuentaCliente = "0"
+        CargarDatosModificarImporte(fila)
         cargarPagosRGVfacturaCliente()
     End Sub
 

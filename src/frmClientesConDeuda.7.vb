@@ -81,16 +81,26 @@ Partial Public Class frmClientesConDeuda
             End If
         End If
     End Sub
+    ' Leaves the selected debt: the panels close and the whole list shows.
     Private Sub Deshacer()
-        Throw New NotImplementedException()
+        lblNomCliente.Text = ""
+        frPagos.Visible = False
+        cmdModificarDeuda.Visible = False
+        cmdEliminarDeuda.Visible = False
+        cmdVerTodos_Click(cmdVerTodos, EventArgs.Empty)
     End Sub
 
+    ' The payments panel of the selected customer, read anew, under the given title.
     Private Sub MostrarPanelDetalle(ByVal sender As Object, ByVal texto As String)
-        Throw New NotImplementedException()
+        Label1.Text = texto
+        verDeuda_Pagada_items_Conmenu()
+        frPagos.Visible = True
     End Sub
 
+    ' The list, read anew, narrowed again to the selected customer beside the panel.
     Private Sub MostrarPanelDetalleHuecoGrid()
-        Throw New NotImplementedException()
+        CargarDeudas()
+        Filtrar_DataGridView(CStr(IdVentaOriginal), "Id_Cliente", grid_Deudas)
     End Sub
 
     Private Sub CargarConfiguracionImpresora()

@@ -41,12 +41,13 @@ Public Class Ayudantes
         Return BD.ConsultaBD_DataTable(sql).Rows(0)(0)
     End Function
 
-    ' Opens the screen as the start does and runs its Load. Mono raises Shown (the licence check,
-    ' which closes the screen) within Show, so the screen is not shown: tests stay behind the check.
+    ' Opens and shows the screen as the start does, behind the licence check: Windows raises Shown
+    ' (the check) only when messages are pumped after Show, Mono within Show unless its form
+    ' already counts Shown as raised; so that is set first, and no messages are pumped.
     Public Function Abrir(Optional ByVal idioma As String = "Castellano") As frmClientesConDeuda
         Pantalla = Crear(idioma)
-        Llamar(Pantalla, "CreateHandle")
-        Llamar(Pantalla, "OnLoad", EventArgs.Empty)
+        GetType(Form).GetField("shown_raised", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Pantalla, True)
+        Pantalla.Show()
         Return Pantalla
     End Function
 
@@ -73,11 +74,12 @@ Public Class Ayudantes
         Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells(columna).Value)).ToList()
     End Function
 
-    ' Answers the next dialog that opens: the action gets the dialog and closes it.
+    ' Answers the next dialog that opens (the newest form of that type): the action gets the
+    ' dialog and closes it.
     Public Shared Sub AlAbrirse(Of T As Form)(ByVal accion As Action(Of T))
         Dim reloj As New Timer With {.Interval = 50}
         AddHandler reloj.Tick, Sub()
-                                   Dim dialogo = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                   Dim dialogo = Application.OpenForms.OfType(Of T).LastOrDefault()
                                    If dialogo IsNot Nothing AndAlso dialogo.Visible Then
                                        reloj.Stop()
                                        accion(dialogo)
