@@ -33,7 +33,7 @@ Partial Public Class frmClientesConDeuda
             End If
             Dim rderw As DataTableReader = dbAcc.ConsultaBD_DataTableReader("SELECT * FROM " & comprobanteBuscado & " WHERE Num_Ticket=" & numventa)
             Dim q As String
-            If rderw.Read Then
+            While rderw.Read
                 q = "INSERT INTO " & comprobanteBuscado & "(Num_Ticket, Cod_Art, Cant, Precio, Costo, Precio__IVA, Precio__IVA___Ganancia, IVA1, Total, Total__IVA, Ganancia1, [Code Articulo], Marcar, Promo, [Precio__IVA___Ganancia (sin ganancia)], [Precio__IVA (sin iva)], [Nombre__iva], [Nombre__ganancia], fecha, hora, numlinea, FechaVenta, REM, Codigo_BD, Rubro, SubRubro, Talle, Color, IdListados, FechaCobranzaImpresa, margen,[Precio de IVA___Ganancia sin Descuento],[Precio de Iva sin Ganancia sin Descuento],Cant_Mayorista,Precio_Mayorista,Precio__IVA___Ganancia_Mayorista,Precio__IVA_Mayorista,Descuento,MarcaRubro,IdListadosPlat)"
                 q = q & " VALUES ('" & numventa & "'"
                 q = q & ",'" & rderw.Item("Cod_Art") & "'"
@@ -84,7 +84,7 @@ Partial Public Class frmClientesConDeuda
                     Insert_BD_Local("INSERT_BD", q, "", True, "")
                 End If
 
-            End If
+            End While
             rderw.Close()
 
             comprobanteBuscado = "tblClientes_Comprobantes"
