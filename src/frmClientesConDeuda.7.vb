@@ -93,8 +93,13 @@ Partial Public Class frmClientesConDeuda
         Throw New NotImplementedException()
     End Sub
 
+    ' The ticket printer and the ticket's texts, from the configuration.
     Private Sub CargarConfiguracionImpresora()
-        Throw New NotImplementedException()
+        Dim cfg = conexBD.ConsultaBD_DataTableReader("SELECT COALESCE(ImpresoraTicket, ''), COALESCE(CabeceraTKT, ''), COALESCE(PieTKT, ''), COALESCE(DatosEmpresa, ''), COALESCE(NumDecimales, 2) FROM Configuracion")
+        If cfg.Read Then
+            ImpresoraTicket = cfg(0) : CabeceraTKT = cfg(1) : PieTKT = cfg(2)
+            DatosConfiguracionEmpresa = cfg(3) : NumDecimales = cfg(4)
+        End If
     End Sub
 
     Private Sub QueHacerEliminarImporte(sender As Object, e As EventArgs) Handles cmdEliminarDeuda.Click
@@ -154,6 +159,7 @@ Partial Public Class frmClientesConDeuda
                 conexBD.Update_BD_Local("Deudas",
                                          DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 109),
                                          campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), False, "", "", "", 0)
+                conexBD.Ejecutar("UPDATE Deuda_Pagos SET Abono = (SELECT Pagado FROM Deudas WHERE Codigo_Cta_Cont = ?) WHERE Id_CtaCteCab = ?", lngCuentaContCliente, lngCuentaContCliente)
 
                 CargarDeudas()
             End If
