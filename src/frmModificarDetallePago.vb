@@ -13,7 +13,7 @@ Public Class frmModificarDetallePago
         Me.Text = "Modificar pago"
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = punto
-        Me.Size = tamaño
+        Me.Size = New Size(Math.Max(tamaño.Width, 310), Math.Max(tamaño.Height, 200))
         secuencia = CLng(fila.Cells("SECUENCIA").Value)
         forma = CStr(fila.Cells("formaPago").Value)
         dtpFecha.Value = CDate(fila.Cells(CFecha).Value)
