@@ -13,8 +13,8 @@ Imports FacturacionElectronicaPV
 Partial Public Class frmClientesConDeuda
     Inherits System.Windows.Forms.Form
 
-    Private Cad_FechaSql As String
-    Private bs_Deudas As BindingSource
+    Private Cad_FechaSql As String = "yyyyMMdd"
+    Private bs_Deudas As New BindingSource
     Private fd As Date
     Private fh As Date
     Private fechasPersonalizadas As Boolean
