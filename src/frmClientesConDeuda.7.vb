@@ -169,7 +169,7 @@ Partial Public Class frmClientesConDeuda
                 conexBD.Update_BD_Local("Deudas",
                                          DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 109),
                                          campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), False, "", "", "", 0)
-                conexBD.Ejecutar("UPDATE Deuda_Pagos SET Abono = (SELECT Pagado FROM Deudas WHERE Codigo_Cta_Cont = ?) WHERE Id_CtaCteCab = ?", lngCuentaContCliente, lngCuentaContCliente)
+                frmCobro.ActualizarPagado(lngCuentaContCliente)
 
                 CargarDeudas()
             End If

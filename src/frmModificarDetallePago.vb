@@ -33,8 +33,7 @@ Public Class frmModificarDetallePago
         If Not IsNumeric(txtImporte.Text) Then Return
         oData.Ejecutar("UPDATE Caja SET Importe = ?, Fecha = ?, cod_formas_pago = ? WHERE Secuencia = ?",
                        CDbl(txtImporte.Text), dtpFecha.Value.ToString("yyyy-MM-dd"), cboForma.SelectedValue, secuencia)
-        oData.Ejecutar("UPDATE Deudas SET Pagado = (SELECT COALESCE(SUM(Importe), 0) FROM Caja WHERE Caja.Codigo_Cta_Cont = Deudas.Codigo_Cta_Cont) WHERE Codigo_Cta_Cont = (SELECT Codigo_Cta_Cont FROM Caja WHERE Secuencia = ?);" &
-                       "UPDATE Deuda_Pagos SET Abono = (SELECT Pagado FROM Deudas WHERE Codigo_Cta_Cont = Deuda_Pagos.Id_CtaCteCab) WHERE Id_CtaCteCab = (SELECT Codigo_Cta_Cont FROM Caja WHERE Secuencia = ?)", secuencia, secuencia)
+        frmCobro.ActualizarPagado(oData.ConsultaBD_DataTable("SELECT Codigo_Cta_Cont FROM Caja WHERE Secuencia = ?", secuencia).Rows(0)(0))
         Me.DialogResult = DialogResult.OK
     End Sub
 End Class
