@@ -14,7 +14,7 @@ CREATE TABLE Rutas_Clientes_Usuarios (id_ruta INTEGER, id_Usuario INTEGER);
 CREATE TABLE Parametro_Inicio (Id_Param INTEGER PRIMARY KEY, Valor VARCHAR(60));
 CREATE TABLE Configuracion (NombreEmpresa VARCHAR(60), Idioma VARCHAR(30), ImpresoraTicket VARCHAR(60), CabeceraTKT VARCHAR(400), PieTKT VARCHAR(400), DatosEmpresa VARCHAR(400), NumDecimales INTEGER DEFAULT 2);
 CREATE TABLE Colores_Formularios (Formulario VARCHAR(200) PRIMARY KEY, Indice INTEGER);
-CREATE TABLE Traducciones (Formulario VARCHAR(60), Control VARCHAR(60), Texto VARCHAR(200));
+CREATE TABLE Traducciones (Formulario VARCHAR(60), Idioma VARCHAR(60), Control VARCHAR(60), Texto VARCHAR(200));
 CREATE TABLE formas_pago (cod_formas_pago INTEGER PRIMARY KEY, descripcion VARCHAR(60));
 CREATE TABLE facturas (COD_FACTURA INTEGER PRIMARY KEY, serie VARCHAR(10), num_factura INTEGER, fecha VARCHAR(20), cta_cliente INTEGER, cod_formas_pago INTEGER, base_imp DECIMAL(18,2), iva DECIMAL(18,2), Total DECIMAL(18,2), SN VARCHAR(1), estado_pago INTEGER, fecha_pago INTEGER, importe_deuda DECIMAL(18,2), cod_tienda VARCHAR(10));
 CREATE TABLE deudas_facturas (cta_factura INTEGER, Entregas DECIMAL(18,2), Pago_Preparacion DECIMAL(18,2));

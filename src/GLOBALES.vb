@@ -87,6 +87,7 @@ End Module
 ' Opens the program's help pages with the system's opener.
 Public Class Ayuda
     Public Sub AbrirAyuda(ByVal tipo As String, ByVal ruta As String)
-        Process.Start(ruta)
+        ' Mono's shell execute does not reach xdg-open here, so it is called by name.
+        Process.Start("xdg-open", """" & ruta.Replace("\"c, "/"c) & """")
     End Sub
 End Class

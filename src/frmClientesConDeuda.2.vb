@@ -86,9 +86,8 @@ Partial Public Class frmClientesConDeuda
         If Me.WindowState = FormWindowState.Maximized Then
             Dim tmp_ancho As Double = Me.Width
             Dim tmp_alto As Double = Me.Height
-            Me.Width = ancho_formulario_diseñador
-            Me.Height = alto_formulario_diseñador
-            ' The same steps as ResizeEnd, but passing ESMAXIMIZADO instead of TamañoResolucion.
+            ' As ResizeEnd, but passing ESMAXIMIZADO; the form keeps its size (setting it here
+            ' resizes the form under Mono and runs this handler again).
             Call Me.tamaño.CambiarTamaño(Me, ancho_formulario_diseñador, alto_formulario_diseñador, tmp_ancho, tmp_alto, ESMAXIMIZADO)
             ancho_formulario_diseñador = Me.Width
             alto_formulario_diseñador = Me.Height
@@ -99,6 +98,7 @@ Partial Public Class frmClientesConDeuda
 #Region "Zoom"
     Private Sub fr_Zoom1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom1.Click
         ReducirResolucion(Me)
+        CargarTamañoForm()
     End Sub
 
     ''' <summary>

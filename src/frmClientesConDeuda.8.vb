@@ -129,7 +129,8 @@ Partial Public Class frmClientesConDeuda
 
         If File.Exists(rutapreparacion) = True Then
             Dim nombreProcesoAIPreparacion As String = "OpenRouterMCPAgenteIA"
-            Dim procesosExistentes = Process.GetProcessesByName(nombreProcesoAIPreparacion)
+            ' Under Mono a process's name is its executable's path.
+            Dim procesosExistentes = Process.GetProcesses().Where(Function(p) Path.GetFileNameWithoutExtension(p.ProcessName) = nombreProcesoAIPreparacion)
 
             ' Running copies are killed and waited for, so only one instance remains. A failure on
             ' one process is ignored and the loop goes on.

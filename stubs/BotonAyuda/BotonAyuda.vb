@@ -8,7 +8,7 @@ Namespace Global.BotonAyuda
 
         Protected Overrides Sub OnClick(ByVal e As EventArgs)
             MyBase.OnClick(e)
-            Process.Start(WebAyuda)
+            Process.Start("xdg-open", """" & WebAyuda & """")
         End Sub
     End Class
 End Namespace

@@ -4,9 +4,10 @@ Imports System.Data.OleDb
 
 Namespace Global.Utilidades
     Public Class Idiomas
-        ' Sets the text of each control that Traducciones names for this form.
+        ' Sets the text of each control that Traducciones names for this form in the program's
+        ' language (the folder of its dialog texts).
         Public Sub TraducirFormulario(ByVal conex As OleDbConnection, ByVal formulario As Form)
-            Dim tabla = New ConexionBD(conex).ConsultaBD_DataTable("SELECT Control, Texto FROM Traducciones WHERE Formulario = ?", formulario.Name)
+            Dim tabla = New ConexionBD(conex).ConsultaBD_DataTable("SELECT Control, Texto FROM Traducciones WHERE Formulario = ? AND Idioma = ?", formulario.Name, IO.Path.GetFileName(Global.ClientesConDeuda.GLOBALES.DirIdioma))
             For Each fila As DataRow In tabla.Rows
                 For Each control In formulario.Controls.Find(CStr(fila("Control")), True)
                     control.Text = CStr(fila("Texto"))

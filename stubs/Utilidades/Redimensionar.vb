@@ -28,14 +28,14 @@ Namespace Global.Utilidades
             Escalar(formulario, ancho, alto, anchoNuevo, altoNuevo, modo)
         End Sub
 
-        ' Scales every control by the ratio of the new size to the old one; a maximized form
-        ' keeps the size the window got.
+        ' Scales every control by the ratio of the new size to the old one, the minimum size no
+        ' further than the new size; a maximized form keeps the size the window got.
         Friend Shared Sub Escalar(ByVal formulario As Form, ByVal ancho As Double, ByVal alto As Double, ByVal anchoNuevo As Double, ByVal altoNuevo As Double, ByVal modo As Integer)
             If ancho <= 0 OrElse alto <= 0 Then Return
             Dim fx As Double = anchoNuevo / ancho, fy As Double = altoNuevo / alto
             formulario.SuspendLayout()
             If modo <> ESMAXIMIZADO Then
-                formulario.MinimumSize = New Size(CInt(formulario.MinimumSize.Width * fx), CInt(formulario.MinimumSize.Height * fy))
+                formulario.MinimumSize = New Size(CInt(Math.Min(formulario.MinimumSize.Width * fx, anchoNuevo)), CInt(Math.Min(formulario.MinimumSize.Height * fy, altoNuevo)))
                 formulario.Size = New Size(CInt(anchoNuevo), CInt(altoNuevo))
             End If
             For Each hijo As Control In formulario.Controls
