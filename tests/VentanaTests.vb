@@ -27,7 +27,11 @@ Public Class VentanaTests
 
     <Fact>
     Public Sub Alejar_encoge_la_pantalla_y_maximizar_la_agranda()
-        Dim f = a.Abrir()
+        ' Without a window manager a shown window is not maximized: this screen is loaded unshown.
+        Dim f = a.Crear()
+        a.Pantalla = f
+        Ayudantes.Llamar(f, "CreateHandle")
+        Ayudantes.Llamar(f, "OnLoad", EventArgs.Empty)
         Dim ancho = f.Width, alto = f.grid_Deudas.Height
         Pulsar(f, "fr_Zoom1_Click")
         Assert.Equal(CInt(ancho * 0.75), f.Width)
