@@ -69,6 +69,11 @@ Public Class Ayudantes
         Llamar(Pantalla, nombre, grid, New DataGridViewCellEventArgs(grid.Columns(columna).Index, fila))
     End Sub
 
+    ' Clicks the shown debt of that customer in grid_Deudas.
+    Public Sub Elegir(ByVal cliente As String, Optional ByVal columna As String = "Cliente")
+        Pulsar(Pantalla.grid_Deudas, Pantalla.grid_Deudas.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Visible AndAlso CStr(r.Cells("Cliente").Value) = cliente).Index, columna)
+    End Sub
+
     ' Rows of a grid that are shown, as the values of one column.
     Public Shared Function Visibles(ByVal grid As DataGridView, ByVal columna As String) As List(Of String)
         Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells(columna).Value)).ToList()

@@ -16,7 +16,7 @@ Public Class CobroTests
 
     ' Selects Ana's debt and collects through the dialog; the action fills and closes it.
     Private Sub Cobrar(ByVal accion As Action(Of frmCobro))
-        a.Pulsar(f.grid_Deudas, f.grid_Deudas.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Visible AndAlso CStr(r.Cells("Cliente").Value) = "Ana Gil").Index, "Cliente")
+        a.Elegir("Ana Gil")
         Ayudantes.AlAbrirse(Of frmCobro)(accion)
         Ayudantes.Llamar(f, "cmdCobro_Click", f.cmdCobro, EventArgs.Empty)
     End Sub

@@ -15,10 +15,6 @@ Public Class ImporteTests
         a.Dispose()
     End Sub
 
-    Private Sub Elegir(ByVal nombre As String)
-        a.Pulsar(f.grid_Deudas, f.grid_Deudas.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Visible AndAlso CStr(r.Cells("Cliente").Value) = nombre).Index, "Cliente")
-    End Sub
-
     ' Accepts the change; the employee dialog is answered with Marta, or cancelled.
     Private Sub Aceptar(Optional ByVal empleado As Boolean = True)
         Ayudantes.AlAbrirse(Of frmEmpleados)(Sub(d)
@@ -33,7 +29,7 @@ Public Class ImporteTests
 
     <Fact>
     Public Sub Modificar_fija_lo_que_se_debe_con_el_empleado()
-        Elegir("Ana Gil")
+        a.Elegir("Ana Gil")
         Ayudantes.Llamar(f, "cmdModificarDeuda_Click", f.cmdModificarDeuda, EventArgs.Empty)
         Assert.Equal({"10", "100.00", "40.00", "60"}, {f.txtFactura.Text, f.txtImporte.Text, f.txtPagado.Text, f.txtImporteNuevo.Text})
         f.txtImporteNuevo.Text = "25"
@@ -45,7 +41,7 @@ Public Class ImporteTests
 
     <Fact>
     Public Sub Un_importe_igual_o_mayor_se_pregunta_y_registra_el_pago_en_incidencias()
-        Elegir("Ana Gil")
+        a.Elegir("Ana Gil")
         Ayudantes.Llamar(f, "cmdModificarDeuda_Click", f.cmdModificarDeuda, EventArgs.Empty)
         f.txtImporteNuevo.Text = "60"
         Dim pregunta As String = Nothing
@@ -62,7 +58,7 @@ Public Class ImporteTests
 
     <Fact>
     Public Sub Sin_empleado_o_sin_importe_no_cambia_nada()
-        Elegir("Ana Gil")
+        a.Elegir("Ana Gil")
         Ayudantes.Llamar(f, "cmdModificarDeuda_Click", f.cmdModificarDeuda, EventArgs.Empty)
         f.txtImporteNuevo.Text = "25"
         Aceptar(empleado:=False)
@@ -74,7 +70,7 @@ Public Class ImporteTests
 
     <Fact>
     Public Sub Eliminar_borra_la_deuda_y_registra_las_incidencias()
-        Elegir("Luis Gil")
+        a.Elegir("Luis Gil")
         Ayudantes.Llamar(f, "QueHacerEliminarImporte", f.cmdEliminarDeuda, EventArgs.Empty)
         Aceptar()
         Assert.Equal(0L, a.Valor("SELECT COUNT(*) FROM Deudas WHERE Codigo_Cta_Cont = 11"))

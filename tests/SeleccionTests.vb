@@ -16,10 +16,6 @@ Public Class SeleccionTests
         a.Dispose()
     End Sub
 
-    Private Function Fila(ByVal nombre As String) As Integer
-        Return f.grid_Deudas.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Visible AndAlso CStr(r.Cells("Cliente").Value) = nombre).Index
-    End Function
-
     <Fact>
     Public Sub Buscar_por_nombre_deja_las_filas_que_coinciden_y_vacio_todas()
         f.ct_buscar_n.Text = "lu"
@@ -30,7 +26,7 @@ Public Class SeleccionTests
 
     <Fact>
     Public Sub Elegir_una_deuda_muestra_el_cliente_sus_pagos_y_lo_pendiente()
-        a.Pulsar(f.grid_Deudas, Fila("Ana Gil"), "Cliente")
+        a.Elegir("Ana Gil")
         Assert.Equal({"Ana Gil", "Ana Gil"}, Ayudantes.Visibles(f.grid_Deudas, "Cliente"))
         Assert.Equal("Ana Gil", f.lblNomCliente.Text)
         Assert.Equal(1, f.gridPagos.Rows.Count)
@@ -40,7 +36,7 @@ Public Class SeleccionTests
 
     <Fact>
     Public Sub Ver_deudas_vuelve_a_mostrar_todas()
-        a.Pulsar(f.grid_Deudas, Fila("Luis Gil"), "Cliente")
+        a.Elegir("Luis Gil")
         Ayudantes.Llamar(f, "cmdVerTodos_Click", f.cmdVerTodos, EventArgs.Empty)
         Assert.Equal(3, Ayudantes.Visibles(f.grid_Deudas, "Cliente").Count)
     End Sub
@@ -53,7 +49,7 @@ Public Class SeleccionTests
                                                              destinatario = d.Destinatario
                                                              d.Close()
                                                          End Sub)
-        a.Pulsar(f.grid_Deudas, Fila("Luis Gil"), "Enviar")
+        a.Elegir("Luis Gil", "Enviar")
         Assert.Equal("Luis Gil Saldo: 70", mensaje)
         Assert.Equal(2L, destinatario)
         Assert.Equal("", f.lblNomCliente.Text)
