@@ -1,5 +1,4 @@
 ' An employee, as frmEmpleados returns the chosen one.
 Public Class Tabla_Empleados
     Public Property Cod_Empleado As Long
-    Public Property Nombre As String
 End Class

@@ -23,7 +23,7 @@ Public Class frmEmpleados
 
     Private Sub Aceptar(ByVal sender As Object, ByVal e As EventArgs)
         If lista.SelectedItem Is Nothing Then Return
-        Valor = New Tabla_Empleados With {.Cod_Empleado = CLng(lista.SelectedValue), .Nombre = lista.Text}
+        Valor = New Tabla_Empleados With {.Cod_Empleado = CLng(lista.SelectedValue)}
         Me.DialogResult = DialogResult.OK
     End Sub
 End Class
