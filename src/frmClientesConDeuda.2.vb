@@ -178,13 +178,16 @@ Partial Public Class frmClientesConDeuda
         Dim cn As New OleDbConnection(cadenaConexion)
         ' The connection is opened here, before it is handed to ConexionBD.
         cn.Open()
-        Dim conexion As New Utilidades.ConexionBD(cn)
-        Dim lector As DataTableReader = conexion.ConsultaBD_DataTableReader("")
-        ' Only the first row is read.
-        If lector.Read() Then
-            disco = CStr(lector(""))
-            procesador = CStr(lector(""))
-        End If
-        cn.Close()
+        Try
+            Dim conexion As New Utilidades.ConexionBD(cn)
+            Dim lector As DataTableReader = conexion.ConsultaBD_DataTableReader("")
+            ' Only the first row is read.
+            If lector.Read() Then
+                disco = CStr(lector(""))
+                procesador = CStr(lector(""))
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Sub
 End Class

@@ -137,12 +137,12 @@ Partial Public Class frmClientesConDeuda
 
             If e.ColumnIndex = grid_Deudas.Columns("Enviar").Index Then
 
-                Dim ValorSaldoDeuda = CDbl(grid_Deudas.Rows(e.RowIndex).Cells("Valor_Total").Value)
+                Dim ValorSaldoDeuda = CDbl(grid_Deudas.Rows(e.RowIndex).Cells("Valor_Total").Value) - CDbl(IIf(IsDBNull(grid_Deudas.Rows(e.RowIndex).Cells("Abono").Value), 0, grid_Deudas.Rows(e.RowIndex).Cells("Abono").Value))
                 Dim nomcliente = CStr(grid_Deudas.Rows(e.RowIndex).Cells("cliente").Value)
                 Dim idcliente = CInt(grid_Deudas.Rows(e.RowIndex).Cells("Id_Cliente").Value)
 
-                ' The message carries Valor_Total, not Valor_Total minus Abono, e.g. "<cliente>
-                ' Saldo: 1500".
+                ' The message carries Valor_Total minus Abono (a null Abono counts as 0), e.g.
+                ' "<cliente> Saldo: 1500".
                 Dim mensaje = nomcliente & " Saldo: " & ValorSaldoDeuda
                 Dim f_enviarMensaje As New EnvioMensajes.frmMensaje(gNum_Psw, gUsrPSW, gNom_PC, gIPservidor, gNomBD_Local, idcliente, mensaje)
                 f_enviarMensaje.ShowDialog()

@@ -138,6 +138,7 @@ Partial Public Class frmClientesConDeuda
 
         Dim Resp As DialogResult
         Resp = extraCobro.ShowDialog
+        extraCobro.Dispose()
         ' Only an accepted payment clears the selected customer and invoice, hides the detail
         ' panels and reloads the debts.
         If System.Windows.Forms.DialogResult.OK = Resp Then
@@ -160,7 +161,7 @@ Partial Public Class frmClientesConDeuda
         frModificarImporte.Visible = True
         lblInfoModificar.Visible = True
         frNuevoImporte.Visible = True
-        lblInfoEliminar.Visible = True
+        lblInfoEliminar.Visible = False
         txtImporteNuevo.Focus()
     End Sub
 

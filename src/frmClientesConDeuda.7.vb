@@ -25,7 +25,7 @@ Partial Public Class frmClientesConDeuda
                 blnInsert = False
                 Dim dblImporteNuevo As Double = CType(txtImporteNuevo.Text, Double)
                 Dim dblPendientePago As Double = CType(txtPendientePago.Text, Double)
-                If dblImporteNuevo >= dblPendientePago Then
+                If dblImporteNuevo < dblPendientePago Then
                     blnInsert = False
                     Dim msgImporte As MsgBoxResult = MsgBox(DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 92), CType(vbOKCancel + vbQuestion, MsgBoxStyle), DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 93))
                     If msgImporte = MsgBoxResult.Ok Then

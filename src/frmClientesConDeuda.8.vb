@@ -140,6 +140,7 @@ Partial Public Class frmClientesConDeuda
                     proceso.WaitForExit()
                 Catch ex As Exception
                 End Try
+                proceso.Dispose()
             Next
 
             ' Una pequeña pausa extra de seguridad para que Windows libere los recursos del proceso
@@ -151,6 +152,7 @@ Partial Public Class frmClientesConDeuda
             procivacorreo.StartInfo.FileName = rutapreparacion
             procivacorreo.StartInfo.Arguments = strargumentos
             procivacorreo.Start()
+            procivacorreo.Dispose()
         End If
     End Sub
 

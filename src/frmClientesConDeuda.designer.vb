@@ -870,7 +870,7 @@ Partial Class frmClientesConDeuda
         Me.nomCliente.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.nomCliente.DataPropertyName = "NOM_CLIENTE"
         DataGridViewCellStyle13.Font = New System.Drawing.Font("Arial", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        DataGridViewCellStyle13.NullValue = "LUIS SANZ ORTEGA"
+        DataGridViewCellStyle13.NullValue = ""
         Me.nomCliente.DefaultCellStyle = DataGridViewCellStyle13
         Me.nomCliente.FillWeight = 2168.0!
         Me.nomCliente.HeaderText = "Cliente"

@@ -70,19 +70,17 @@ Partial Public Class frmClientesConDeuda
         'obtengo el nombre de la bd a la que estoy conectado
         Me.BaseDatos = obtenerNombreBD()
 
+        'si el proveedor es SQLOLEDB o espia
+        If LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.ProveedorSql) Or LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.proveedorEspia) Then
+            Me.tieneFactElect = (My.Settings.FacturaElectronicaNorm <> 0)
+            Me._selecciones = My.Resources.tablaFacturasNuevo
+        End If
+
         'lanzo la ventana principal
         lanzarPrincipal()
 
         'obtengo el id del cliente 
         Me.cliente_caja = clienteCaja
-
-        'si el proveedor es SQLOLEDB o espia
-        If LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.ProveedorSql) Or LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.proveedorEspia) Then
-            ' This runs after lanzarPrincipal, so CrearVista and CargarDatosIniciales still saw
-            ' the default invoice setting and table from the field initialisers.
-            Me.tieneFactElect = (My.Settings.FacturaElectronicaNorm <> 0)
-            Me._selecciones = My.Resources.tablaFacturasNuevo
-        End If
 
     End Sub
     Public Sub New()
@@ -116,12 +114,12 @@ Partial Public Class frmClientesConDeuda
             ' A missing Configuracion row or a null Idioma both leave the language as Castellano.
             Me.idiomaTrad = IIf(IsDBNull(dr("Idioma")), "Castellano", dr("Idioma"))
         End If
-        lanzarPrincipal()
         'si el proveedor es SQLOLEDB o espia
         If LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.ProveedorSql) Or LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.proveedorEspia) Then
             Me.tieneFactElect = (My.Settings.FacturaElectronicaNorm <> 0)
             Me._selecciones = My.Resources.tablaFacturasNuevo
         End If
+        lanzarPrincipal()
     End Sub
 
     ''' <summary>

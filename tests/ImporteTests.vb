@@ -32,18 +32,18 @@ Public Class ImporteTests
         a.Elegir("Ana Gil")
         Ayudantes.Llamar(f, "cmdModificarDeuda_Click", f.cmdModificarDeuda, EventArgs.Empty)
         Assert.Equal({"10", "100.00", "40.00", "60"}, {f.txtFactura.Text, f.txtImporte.Text, f.txtPagado.Text, f.txtImporteNuevo.Text})
-        f.txtImporteNuevo.Text = "25"
+        f.txtImporteNuevo.Text = "80"
         Aceptar()
-        Assert.Equal(25.0, CDbl(f.txtPendientePago.Text))
-        Assert.Equal(65.0, CDbl(a.Valor("SELECT Importe FROM Deudas WHERE Codigo_Cta_Cont = 10")))
+        Assert.Equal(80.0, CDbl(f.txtPendientePago.Text))
+        Assert.Equal(120.0, CDbl(a.Valor("SELECT Importe FROM Deudas WHERE Codigo_Cta_Cont = 10")))
         Assert.False(f.frModificarImporte.Visible)
     End Sub
 
     <Fact>
-    Public Sub Un_importe_igual_o_mayor_se_pregunta_y_registra_el_pago_en_incidencias()
+    Public Sub Un_importe_menor_se_pregunta_y_registra_el_pago_en_incidencias()
         a.Elegir("Ana Gil")
         Ayudantes.Llamar(f, "cmdModificarDeuda_Click", f.cmdModificarDeuda, EventArgs.Empty)
-        f.txtImporteNuevo.Text = "60"
+        f.txtImporteNuevo.Text = "25"
         Dim pregunta As String = Nothing
         Ayudantes.AlAbrirse(Of Form)(Sub(d)
                                          If TypeOf d Is frmEmpleados Then Return
@@ -54,13 +54,14 @@ Public Class ImporteTests
         Assert.Equal("Modificar deuda", pregunta)
         Assert.Equal(1L, Incidencias())
         Assert.Equal(1L, a.Valor("SELECT COUNT(*) FROM Incidencias WHERE Tabla = 'Incidencias' AND Texto LIKE '%Empleado: 3.%'"))
+        Assert.Equal("Importe pagado: 35", a.Valor("SELECT Detalle FROM Incidencias WHERE Tabla = 'Caja'"))
     End Sub
 
     <Fact>
     Public Sub Sin_empleado_o_sin_importe_no_cambia_nada()
         a.Elegir("Ana Gil")
         Ayudantes.Llamar(f, "cmdModificarDeuda_Click", f.cmdModificarDeuda, EventArgs.Empty)
-        f.txtImporteNuevo.Text = "25"
+        f.txtImporteNuevo.Text = "80"
         Aceptar(empleado:=False)
         f.txtImporteNuevo.Text = ""
         Ayudantes.Llamar(f, "NuevoImporteMotivo", f.cmdAceptarImporte, EventArgs.Empty)

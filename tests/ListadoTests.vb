@@ -60,7 +60,16 @@ Public Class ListadoTests
         a.Dispose()
         Dim catalogo = "Prueba" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Using b As New Ayudantes("Provider=SQLOLEDB;Data Source=localhost;Initial Catalog=" & catalogo)
-            Assert.Equal(UCase(catalogo), b.Abrir().obtenerNombreBD())
+            ' On a server provider the view of invoices follows FacturaElectronicaNorm: only those sent.
+            Dim ajustes = GetType(frmClientesConDeuda).Assembly.GetType("ClientesConDeuda.My.MySettings").GetProperty("Default").GetValue(Nothing)
+            ajustes("FacturaElectronicaNorm") = 1
+            b.Datos("INSERT INTO facturas (COD_FACTURA, SN) VALUES (1, 'S'), (2, 'N')")
+            Try
+                Assert.Equal(UCase(catalogo), b.Abrir().obtenerNombreBD())
+            Finally
+                ajustes("FacturaElectronicaNorm") = 0
+            End Try
+            Assert.Equal(1L, b.Valor("SELECT COUNT(*) FROM Vista_Facturas"))
         End Using
         IO.File.Delete(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, catalogo & ".db"))
     End Sub

@@ -11,15 +11,15 @@ Public Class MigracionTests
     End Sub
 
     ' ElProgreso.accdb (a SQLite file) with sale 7 of two lines and one voucher, as a ticket and
-    ' as a boleta.
+    ' as a boleta; an article code and an email hold an apostrophe.
     Private Sub Venta()
         a.Datos("ATTACH DATABASE '" & progreso & "' AS p")
         For Each fin In {"", "_boletas"}
             a.Datos("CREATE TABLE p.tbllinea_ventas" & fin & " AS SELECT * FROM tbllinea_ventas" & fin & ";" &
                     "CREATE TABLE p.tblClientes_Comprobantes" & fin & " AS SELECT * FROM tblClientes_Comprobantes" & fin & ";" &
-                    "INSERT INTO p.tbllinea_ventas" & fin & " (Num_Ticket, Cod_Art, Cant, Marcar, Promo, margen) VALUES (7, 'A1', 2, 'True', 'False', 'False'), (7, 'A2', 1, 'False', 'False', 'False');" &
-                    "INSERT INTO p.tblClientes_Comprobantes" & fin & " (Num_Ticket, Total, Modificado, Modificando, legajomostrador, legajodespachante, chkFiscal, CorreoElectronicoAviso) " &
-                    "VALUES (7, 150, 'False', 'False', 'real', 'real', 'False', 'False')")
+                    "INSERT INTO p.tbllinea_ventas" & fin & " (Num_Ticket, Cod_Art, Cant, Marcar, Promo, margen) VALUES (7, 'A1', 2, 'True', 'False', 'False'), (7, 'A''2', 1, 'False', 'False', 'False');" &
+                    "INSERT INTO p.tblClientes_Comprobantes" & fin & " (Num_Ticket, Total, Modificado, Modificando, legajomostrador, legajodespachante, chkFiscal, CorreoElectronicoAviso, CorreoElectronico) " &
+                    "VALUES (7, 150, 'False', 'False', 'real', 'real', 'False', 'False', 'o''neil@correo.es')")
         Next
         a.Datos("DETACH DATABASE p")
     End Sub
@@ -31,8 +31,8 @@ Public Class MigracionTests
         Assert.Equal(0L, a.Valor("SELECT COUNT(*) FROM tbllinea_ventas"))
         Venta()
         f.PasarABDNueva(7, False)
-        Assert.Equal("A1 A2", a.Valor("SELECT group_concat(Cod_Art, ' ') FROM tbllinea_ventas WHERE Num_Ticket = '7'"))
-        Assert.Equal("150", a.Valor("SELECT group_concat(Total) FROM tblClientes_Comprobantes WHERE Num_Ticket = '7'"))
+        Assert.Equal("A1 A'2", a.Valor("SELECT group_concat(Cod_Art, ' ') FROM tbllinea_ventas WHERE Num_Ticket = '7'"))
+        Assert.Equal("150 o'neil@correo.es", a.Valor("SELECT group_concat(Total || ' ' || CorreoElectronico) FROM tblClientes_Comprobantes WHERE Num_Ticket = '7'"))
         Assert.Equal(0L, a.Valor("SELECT COUNT(*) FROM tbllinea_ventas_boletas"))
     End Sub
 

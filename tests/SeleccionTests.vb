@@ -54,6 +54,13 @@ Public Class SeleccionTests
         Assert.Equal(2L, destinatario)
         Assert.Equal("", f.lblNomCliente.Text)
         Assert.Equal(3, Ayudantes.Visibles(f.grid_Deudas, "Cliente").Count)
+        ' A debt paid in part: the balance is what is still owed.
+        Ayudantes.AlAbrirse(Of EnvioMensajes.frmMensaje)(Sub(d)
+                                                             mensaje = d.Mensaje
+                                                             d.Close()
+                                                         End Sub)
+        a.Elegir("Ana Gil", "Enviar")
+        Assert.Equal("Ana Gil Saldo: 60", mensaje)
     End Sub
 
     <Fact>

@@ -31,11 +31,11 @@ Namespace Global.Utilidades
             Return Me._conexion.Ejecutar(sql, valores)
         End Function
 
-        ' A table named INSERT_BD... means that valores is a whole statement to run; any other
-        ' table stores valores as the text of a new row.
-        Public Sub Insert_BD_Local(ByVal tabla As String, ByVal valores As String, ByVal campo As String, ByVal fichero As Boolean, ByVal extra As String)
+        ' A table named INSERT_BD... means that valores is a whole statement to run, with parametros
+        ' for its "?" marks; any other table stores valores as the text of a new row.
+        Public Sub Insert_BD_Local(ByVal tabla As String, ByVal valores As String, ByVal campo As String, ByVal fichero As Boolean, ByVal extra As String, ByVal ParamArray parametros() As Object)
             If tabla.StartsWith("INSERT_BD", StringComparison.OrdinalIgnoreCase) Then
-                Ejecutar(valores)
+                Ejecutar(valores, parametros)
             Else
                 Ejecutar("INSERT INTO " & tabla & " (Tabla, Texto, Fecha) VALUES (?, ?, ?)", tabla, valores, Now)
             End If
