@@ -1,4 +1,4 @@
-' J8: collecting a payment through frmCobro.
+' Collecting a payment through frmCobro.
 Public Class CobroTests
     Implements IDisposable
     Private ReadOnly a As New Ayudantes()

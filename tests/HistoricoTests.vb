@@ -1,4 +1,4 @@
-' J14: the history of paid invoices between two dates.
+' The history of paid invoices between two dates.
 Public Class HistoricoTests
     Implements IDisposable
     Private ReadOnly a As New Ayudantes()

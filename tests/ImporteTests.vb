@@ -1,4 +1,4 @@
-' J9, J10: changing what is owed and deleting the debt, with the employee responsible.
+' Changing what is owed and deleting the debt, with the employee responsible.
 Public Class ImporteTests
     Implements IDisposable
     Private ReadOnly a As New Ayudantes()

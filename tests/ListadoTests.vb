@@ -1,4 +1,4 @@
-' J1, J2, J3, J22: opening the screen, the licence check, reopening, the database name.
+' Opening the screen, the licence check, reopening, the database name.
 Public Class ListadoTests
     Implements IDisposable
     Private ReadOnly a As New Ayudantes()

@@ -1,4 +1,4 @@
-' J21: a sale copied from ElProgreso.accdb; the motives of the listed debts.
+' A sale copied from ElProgreso.accdb; the motives of the listed debts.
 Public Class MigracionTests
     Implements IDisposable
     Private ReadOnly a As New Ayudantes()

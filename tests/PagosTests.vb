@@ -1,4 +1,4 @@
-' J11, J12, J13: deleting, changing and reprinting a payment of the selected debt.
+' Deleting, changing and reprinting a payment of the selected debt.
 Public Class PagosTests
     Implements IDisposable
     Private ReadOnly a As New Ayudantes()

@@ -1,4 +1,4 @@
-' J4-J7: searching, selecting a debt, showing all again, messaging the customer.
+' Searching, selecting a debt, showing all again, messaging the customer.
 Public Class SeleccionTests
     Implements IDisposable
     Private ReadOnly a As New Ayudantes()

@@ -1,4 +1,4 @@
-' J15-J20: resize and zoom, colours, language, help, assistant and library name.
+' Resize and zoom, colours, language, help, assistant and library name.
 Public Class VentanaTests
     Implements IDisposable
     Private ReadOnly a As New Ayudantes()
