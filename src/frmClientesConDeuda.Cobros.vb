@@ -3,8 +3,6 @@ Imports Utilidades.Validaciones
 Partial Public Class frmClientesConDeuda
     Inherits System.Windows.Forms.Form
 
-    Private cdatos As Utilidades.Colorear
-
     ' Introducido en el Formulario de Cobro
     Dim factura_cobro_motivo As Long
     Dim factura_cobro_num As Long
@@ -109,7 +107,7 @@ Partial Public Class frmClientesConDeuda
     End Function
     Private Sub ct_buscar_n_TextChanged(sender As Object, e As EventArgs) Handles ct_buscar_n.TextChanged
         ' Filters the debt rows by the name column as the user types.
-        Dim numCasosFiltrados = Filtrar_DataGridView(ct_buscar_n.Text, ct_titulo_apellidos_y_nombre, grid_Deudas)
+        Filtrar_DataGridView(ct_buscar_n.Text, ct_titulo_apellidos_y_nombre, grid_Deudas)
     End Sub
 
     Private Sub cmdVerTodos_Click(sender As Object, e As EventArgs) Handles cmdVerTodos.Click
@@ -119,7 +117,7 @@ Partial Public Class frmClientesConDeuda
             dobleclick_cobro_ok = False
             CargarDeudas()
         End If
-        Dim numCasosFiltrados = Filtrar_DataGridView("", ct_titulo_apellidos_y_nombre, grid_Deudas)
+        Filtrar_DataGridView("", ct_titulo_apellidos_y_nombre, grid_Deudas)
     End Sub
 
     Private Sub cmdCobro_Click(sender As Object, e As EventArgs) Handles cmdCobro.Click

@@ -9,7 +9,6 @@ Partial Public Class frmClientesConDeuda
     Friend WithEvents cmdAsistenteIA As Button
     Friend WithEvents lblDll As Label
 
-    Private Shared frmInstance As frmClientesConDeuda
     Dim IdClienteDeuda As Long
     Dim IdVentaOriginal As Long
     Dim cSource As New BindingSource
@@ -54,21 +53,19 @@ Partial Public Class frmClientesConDeuda
             " where Deuda_Pagos.Estado=" & Estado.Pendiente_de_pago &
         " And C.Error_Bd=" & BaseDatos_Normal
 
-        Dim SelStrCommand = StrSQL
-
         ' With this setting on, only debts of sub-agendas on routes assigned to the current user
         ' (with estado 0) are listed.
         If cfgControlDeudasClientesRepartidos Then
-            SelStrCommand += " AND C.IdSubAgenda IN (SELECT Id_SubAgenda FROM Clientes_Rutas_Asignadas WHERE estado=0 AND Id_Ruta IN (SELECT id_ruta FROM Rutas_Clientes_Usuarios WHERE id_Usuario=" & IdUsuario & ")) "
+            StrSQL += " AND C.IdSubAgenda IN (SELECT Id_SubAgenda FROM Clientes_Rutas_Asignadas WHERE estado=0 AND Id_Ruta IN (SELECT id_ruta FROM Rutas_Clientes_Usuarios WHERE id_Usuario=" & IdUsuario & ")) "
 
 
         End If
 
         ' The terminator is added after the optional route filter so it stays at the end.
-        SelStrCommand += ";"
+        StrSQL += ";"
 
 
-        Dim cBD_Local = conexBD.ConsultaBD_DataTable(SelStrCommand)
+        Dim cBD_Local = conexBD.ConsultaBD_DataTable(StrSQL)
 
         cBD_Local.TableName = "Configuration"
 
@@ -166,7 +163,7 @@ Partial Public Class frmClientesConDeuda
             frMotivos.Visible = False
 
             ' This narrows the grid to every pending installment of the clicked customer.
-            Dim NumFilas = Filtrar_DataGridView(CStr(IdVentaOriginal), "Id_Cliente", grid_Deudas)
+            Filtrar_DataGridView(CStr(IdVentaOriginal), "Id_Cliente", grid_Deudas)
 
             Call verDeuda_Pagada_items_Conmenu()
 

@@ -146,11 +146,8 @@ Partial Public Class frmClientesConDeuda
             ' Una pequeña pausa extra de seguridad para que Windows libere los recursos del proceso
             Thread.Sleep(2000)
 
-            Dim strargumentos As String = ""
-
             Dim procivacorreo = New Process()
             procivacorreo.StartInfo.FileName = rutapreparacion
-            procivacorreo.StartInfo.Arguments = strargumentos
             procivacorreo.Start()
             procivacorreo.Dispose()
         End If

@@ -122,8 +122,7 @@ Partial Public Class frmClientesConDeuda
     End Sub
     Private Sub PagosDeLaDeuda(sender As Object, e As DataGridViewCellEventArgs) Handles gridPagos.CellClick
         If e.RowIndex > -1 Then
-            Dim intColumna As Integer = e.ColumnIndex
-            Select Case intColumna
+            Select Case e.ColumnIndex
                 Case gridPagos.Columns(TextosCuadrosDeDialogo(TD_ClientesConDeuda, 18)).Index
                     AccionEliminarPago(gridPagos.Rows(e.RowIndex))
                 Case gridPagos.Columns(TextosCuadrosDeDialogo(TD_ClientesConDeuda, 19)).Index
@@ -194,8 +193,6 @@ Partial Public Class frmClientesConDeuda
         If blnRealizarAccion And ImpresoraTicket.Length > 0 Then
             Dim strTotalprovisional As String = FormatNumber(RowActual.Cells(TextosCuadrosDeDialogo(TD_ClientesConDeuda, 21)).Value, NumDecimales,
                                                              TriState.True, TriState.False, TriState.False)
-            Dim strTotalprovisional2 As String = FormatNumber(0, NumDecimales,
-                                                              TriState.True, TriState.False, TriState.False)
 
             Dim Imprimir As New Ticket.Imprimir(conexBD, DirIdioma, NumDecimales)
 

@@ -13,7 +13,6 @@ Partial Public Class frmClientesConDeuda
     ''' </summary>
     Dim ancho_formulario_diseñador As Double
     Dim alto_formulario_diseñador As Double
-    Dim colorear As Utilidades.Colorear
 
     Friend WithEvents fr_cabecera As System.Windows.Forms.Panel
     Friend WithEvents Frame4 As System.Windows.Forms.Panel
