@@ -15,9 +15,9 @@ Public Module GLOBALES
     Public Const ct_dosDecimales As Integer = 2
     Public Const CGrabar As String = " Fecha: "
     Public Const CFecha As String = "fechapago"
-    Public Const CPunto As String = ","
-    Public Const CIrTml As String = "."
-    Public Const campo_G_C_B_D_E_D As String = "error_BD"
+    Public Const CComa As String = ","
+    Public Const CPunto As String = "."
+    Public Const campo_error_BD As String = "error_BD"
     Public Const FicheroGBDSrvFac As Boolean = False
 
     ' Column names of grid_Deudas' query.

@@ -40,7 +40,7 @@ Partial Public Class frmClientesConDeuda
                 blnInsert = True
             End If
             If blnInsert Then
-                Dim Punto As Point = New Point(Me.Left + frHijo.Left + frModificarImporte.Left + 0, Me.Top + frHijo.Top + frModificarImporte.Top + 0)
+                Dim Punto As Point = New Point(Me.Left + frHijo.Left + frModificarImporte.Left, Me.Top + frHijo.Top + frModificarImporte.Top)
                 Dim Tamaño As Size = frModificarImporte.Size
                 Dim LSelEmp As New frmEmpleados(Punto, Tamaño)
                 If LSelEmp.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -50,24 +50,24 @@ Partial Public Class frmClientesConDeuda
                             Dim strInsertIncidencia As String = ""
                             strInsertIncidencia &= DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 94) & lngCuentaContCliente & "."
                             strInsertIncidencia &= CGrabar & System.DateTime.Now.ToShortDateString & "."
-                            strInsertIncidencia &= DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 95) & CType(dblImportePagado, String) & "."
+                            strInsertIncidencia &= DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 95) & dblImportePagado & "."
                             strInsertIncidencia &= DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 68) & DatosEmpleados.Cod_Empleado & "."
                             strInsertIncidencia &= DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 96)
                             strInsertIncidencia &= DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 97) & strNombreClienteConDeuda & "."
 
-                            conexBD.Insert_BD_Local("Incidencias", strInsertIncidencia, campo_G_C_B_D_E_D, FicheroGBDSrvFac, "")
+                            conexBD.Insert_BD_Local("Incidencias", strInsertIncidencia, campo_error_BD, FicheroGBDSrvFac, "")
 
                             CargarDeudas()
 
-                            conexBD.GenerarIncidencia("Caja", "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 87), CLng(DatosEmpleados.Cod_Empleado), DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 91) & CStr(dblImportePagado))
+                            conexBD.GenerarIncidencia("Caja", "Codigo_Cta_Cont = " & lngCuentaContCliente, "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 87), DatosEmpleados.Cod_Empleado, DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 91) & dblImportePagado)
                         Else
-                            conexBD.Update_BD_Local("Deudas", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 95) & txtImporteNuevo.Text & ".", campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), False, CStr(0), "", "", CLng(DatosEmpleados.Cod_Empleado))
+                            conexBD.Update_BD_Local("Deudas", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 95) & txtImporteNuevo.Text & ".", campo_error_BD, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & lngCuentaContCliente, False, "0", "", "", DatosEmpleados.Cod_Empleado)
                         End If
                     Else
-                        conexBD.Delete_BD_Local("Deudas", campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente))
-                        conexBD.GenerarIncidencia("Deudas", "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 103), CLng(DatosEmpleados.Cod_Empleado), "")
+                        conexBD.Delete_BD_Local("Deudas", campo_error_BD, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & lngCuentaContCliente)
+                        conexBD.GenerarIncidencia("Deudas", "Codigo_Cta_Cont = " & lngCuentaContCliente, "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 103), DatosEmpleados.Cod_Empleado, "")
 
-                        conexBD.GenerarIncidencia("Caja", "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 104), CLng(DatosEmpleados.Cod_Empleado), DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 111) & txtImporte.Text)
+                        conexBD.GenerarIncidencia("Caja", "Codigo_Cta_Cont = " & lngCuentaContCliente, "", "", DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 104), DatosEmpleados.Cod_Empleado, DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 111) & txtImporte.Text)
                     End If
                     If Me.blnDeshacer Then
                         Deshacer()
@@ -134,7 +134,7 @@ Partial Public Class frmClientesConDeuda
     End Sub
     Private Function PreguntarSiYOResponsableUsuario() As Tabla_Empleados
         Dim DatosEmpleados As Tabla_Empleados = Nothing
-        Dim Punto As Point = New Point(Me.Left + frHijo.Left + frMotivos.Left + 0, Me.Top + frHijo.Top + frMotivos.Top + 0)
+        Dim Punto As Point = New Point(Me.Left + frHijo.Left + frMotivos.Left, Me.Top + frHijo.Top + frMotivos.Top)
         Dim Tamaño As Size = frDeudas.Size
         Dim LSelEmp As New frmEmpleados(Punto, Tamaño)
         If LSelEmp.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -160,14 +160,14 @@ Partial Public Class frmClientesConDeuda
                 ListaCondiciones(4) = DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 107)
                 Dim strValorCondiciones As String = String.Concat(ListaCondiciones) &
                     RowActual.Cells(CFecha).Value & DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 101) &
-                    Replace(CStr(RowActual.Cells(TextosCuadrosDeDialogo(TD_ClientesConDeuda, 21)).Value), CPunto, CIrTml)
+                    Replace(CStr(RowActual.Cells(TextosCuadrosDeDialogo(TD_ClientesConDeuda, 21)).Value), CComa, CPunto)
 
-                conexBD.Delete_BD_Local("Caja", campo_G_C_B_D_E_D, FicheroGBDSrvFac, strValorCondiciones) 'anula BD
-                conexBD.GenerarIncidencia("Incidencias", strValorCondiciones, "", "", CStr(0), CLng(DatosEmpleados.Cod_Empleado), "")
+                conexBD.Delete_BD_Local("Caja", campo_error_BD, FicheroGBDSrvFac, strValorCondiciones) 'anula BD
+                conexBD.GenerarIncidencia("Incidencias", strValorCondiciones, "", "", "0", DatosEmpleados.Cod_Empleado, "")
 
                 conexBD.Update_BD_Local("Deudas",
                                          DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 109),
-                                         campo_G_C_B_D_E_D, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & CStr(lngCuentaContCliente), False, "", "", "", 0)
+                                         campo_error_BD, FicheroGBDSrvFac, "Codigo_Cta_Cont = " & lngCuentaContCliente, False, "", "", "", 0)
                 frmCobro.ActualizarPagado(lngCuentaContCliente)
 
                 CargarDeudas()
@@ -210,8 +210,8 @@ Partial Public Class frmClientesConDeuda
         Dim tblrCaja = conexBD.ConsultaBD_DataTableReader(strSELECTCaja)
         If tblrCaja.Read Then
         Else
-            Dim Punto As Point = New Point(Me.Left + frHijo.Left + frPagos.Left + 0, Me.Top + frHijo.Top + frPagos.Top + 0)
-            Dim Tamaño As Size = New Size(frPagos.Width, Me.Height - Punto.Y - 0)
+            Dim Punto As Point = New Point(Me.Left + frHijo.Left + frPagos.Left, Me.Top + frHijo.Top + frPagos.Top)
+            Dim Tamaño As Size = New Size(frPagos.Width, Me.Height - Punto.Y)
             Dim frmDetalle As New frmModificarDetallePago(Punto, Tamaño, RowActual)
             If frmDetalle.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 CargarDeudas()
