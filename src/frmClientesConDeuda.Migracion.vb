@@ -31,52 +31,52 @@ Partial Public Class frmClientesConDeuda
             If esboleta Then
                 comprobanteBuscado = "tbllinea_ventas_boletas"
             End If
-            Dim rderw As DataTableReader = dbAcc.ConsultaBD_DataTableReader("SELECT * FROM " & comprobanteBuscado & " WHERE Num_Ticket=" & numventa)
+            Dim rdrLineas As DataTableReader = dbAcc.ConsultaBD_DataTableReader("SELECT * FROM " & comprobanteBuscado & " WHERE Num_Ticket=" & numventa)
             Dim q As String
-            While rderw.Read
+            While rdrLineas.Read
                 q = "INSERT INTO " & comprobanteBuscado & "(Num_Ticket, Cod_Art, Cant, Precio, Costo, Precio__IVA, Precio__IVA___Ganancia, IVA1, Total, Total__IVA, Ganancia1, [Code Articulo], Marcar, Promo, [Precio__IVA___Ganancia (sin ganancia)], [Precio__IVA (sin iva)], [Nombre__iva], [Nombre__ganancia], fecha, hora, numlinea, FechaVenta, REM, Codigo_BD, Rubro, SubRubro, Talle, Color, IdListados, FechaCobranzaImpresa, margen,[Precio de IVA___Ganancia sin Descuento],[Precio de Iva sin Ganancia sin Descuento],Cant_Mayorista,Precio_Mayorista,Precio__IVA___Ganancia_Mayorista,Precio__IVA_Mayorista,Descuento,MarcaRubro,IdListadosPlat)"
                 Dim valores As New List(Of Object) From {numventa}
-                valores.Add(rderw.Item("Cod_Art"))
-                valores.Add(rderw.Item("Cant"))
-                valores.Add(rderw.Item("Precio"))
-                valores.Add(IIf(IsDBNull(rderw.Item("Costo")), 0, rderw.Item("Costo")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Precio__IVA")), 0, rderw.Item("Precio__IVA")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Precio__IVA___Ganancia")), 0, rderw.Item("Precio__IVA___Ganancia")))
-                valores.Add(rderw.Item("IVA1"))
-                valores.Add(IIf(IsDBNull(rderw.Item("Total")), 0, rderw.Item("Total")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Total__IVA")), 0, rderw.Item("Total__IVA")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Ganancia1")), 0, rderw.Item("Ganancia1")))
-                valores.Add(rderw.Item("Code Articulo"))
-                valores.Add(IIf(rderw.Item("Marcar") = True, "true", "false"))
-                valores.Add(IIf(rderw.Item("Promo") = True, "true", "false"))
-                valores.Add(IIf(IsDBNull(rderw.Item("Precio__IVA___Ganancia (sin ganancia)")), 0, rderw.Item("Precio__IVA___Ganancia (sin ganancia)")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Precio__IVA (sin iva)")), 0, rderw.Item("Precio__IVA (sin iva)")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Nombre__iva")), "", rderw.Item("Nombre__iva")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Nombre__ganancia")), 0, rderw.Item("Nombre__ganancia")))
+                valores.Add(rdrLineas.Item("Cod_Art"))
+                valores.Add(rdrLineas.Item("Cant"))
+                valores.Add(rdrLineas.Item("Precio"))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Costo")), 0, rdrLineas.Item("Costo")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Precio__IVA")), 0, rdrLineas.Item("Precio__IVA")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Precio__IVA___Ganancia")), 0, rdrLineas.Item("Precio__IVA___Ganancia")))
+                valores.Add(rdrLineas.Item("IVA1"))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Total")), 0, rdrLineas.Item("Total")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Total__IVA")), 0, rdrLineas.Item("Total__IVA")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Ganancia1")), 0, rdrLineas.Item("Ganancia1")))
+                valores.Add(rdrLineas.Item("Code Articulo"))
+                valores.Add(IIf(rdrLineas.Item("Marcar") = True, "true", "false"))
+                valores.Add(IIf(rdrLineas.Item("Promo") = True, "true", "false"))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Precio__IVA___Ganancia (sin ganancia)")), 0, rdrLineas.Item("Precio__IVA___Ganancia (sin ganancia)")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Precio__IVA (sin iva)")), 0, rdrLineas.Item("Precio__IVA (sin iva)")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Nombre__iva")), "", rdrLineas.Item("Nombre__iva")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Nombre__ganancia")), 0, rdrLineas.Item("Nombre__ganancia")))
 
                 valores.AddRange({Date.Now.ToShortDateString, DateTime.Now.ToShortTimeString})
 
-                valores.Add(rderw.Item("numlinea"))
-                valores.Add(rderw.Item("FechaVenta"))
-                valores.Add(rderw.Item("REM"))
-                valores.Add(rderw.Item("Codigo_BD"))
-                valores.Add(rderw.Item("Rubro"))
-                valores.Add(rderw.Item("SubRubro"))
-                valores.Add(rderw.Item("Talle"))
-                valores.Add(rderw.Item("Color"))
-                valores.Add(IIf(IsDBNull(rderw.Item("IdListados")), 0, rderw.Item("IdListados")))
-                valores.Add(IIf(IsDBNull(rderw.Item("FechaCobranzaImpresa")), "1/1/1990", rderw.Item("FechaCobranzaImpresa")))
-                valores.Add(IIf(rderw.Item("margen") = "True", "true", "false"))
-                valores.Add(IIf(IsDBNull(rderw.Item("Precio de IVA___Ganancia sin Descuento")), 0, rderw.Item("Precio de IVA___Ganancia sin Descuento")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Precio de Iva sin Ganancia sin Descuento")), 0, rderw.Item("Precio de Iva sin Ganancia sin Descuento")))
+                valores.Add(rdrLineas.Item("numlinea"))
+                valores.Add(rdrLineas.Item("FechaVenta"))
+                valores.Add(rdrLineas.Item("REM"))
+                valores.Add(rdrLineas.Item("Codigo_BD"))
+                valores.Add(rdrLineas.Item("Rubro"))
+                valores.Add(rdrLineas.Item("SubRubro"))
+                valores.Add(rdrLineas.Item("Talle"))
+                valores.Add(rdrLineas.Item("Color"))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("IdListados")), 0, rdrLineas.Item("IdListados")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("FechaCobranzaImpresa")), "1/1/1990", rdrLineas.Item("FechaCobranzaImpresa")))
+                valores.Add(IIf(rdrLineas.Item("margen") = "True", "true", "false"))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Precio de IVA___Ganancia sin Descuento")), 0, rdrLineas.Item("Precio de IVA___Ganancia sin Descuento")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Precio de Iva sin Ganancia sin Descuento")), 0, rdrLineas.Item("Precio de Iva sin Ganancia sin Descuento")))
 
-                valores.Add(IIf(IsDBNull(rderw.Item("Cant_Mayorista")), 0, rderw.Item("Cant_Mayorista")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Precio_Mayorista")), 0, rderw.Item("Precio_Mayorista")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Precio__IVA___Ganancia_Mayorista")), 0, rderw.Item("Precio__IVA___Ganancia_Mayorista")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Precio__IVA_Mayorista")), 0, rderw.Item("Precio__IVA_Mayorista")))
-                valores.Add(IIf(IsDBNull(rderw.Item("Descuento")), 0, rderw.Item("Descuento")))
-                valores.Add(IIf(IsDBNull(rderw.Item("MarcaRubro")), 0, rderw.Item("MarcaRubro")))
-                valores.Add(IIf(IsDBNull(rderw.Item("IdListadosPlat")), 0, rderw.Item("IdListadosPlat")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Cant_Mayorista")), 0, rdrLineas.Item("Cant_Mayorista")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Precio_Mayorista")), 0, rdrLineas.Item("Precio_Mayorista")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Precio__IVA___Ganancia_Mayorista")), 0, rdrLineas.Item("Precio__IVA___Ganancia_Mayorista")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Precio__IVA_Mayorista")), 0, rdrLineas.Item("Precio__IVA_Mayorista")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("Descuento")), 0, rdrLineas.Item("Descuento")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("MarcaRubro")), 0, rdrLineas.Item("MarcaRubro")))
+                valores.Add(IIf(IsDBNull(rdrLineas.Item("IdListadosPlat")), 0, rdrLineas.Item("IdListadosPlat")))
                 q = q & " VALUES (" & String.Join(",", Enumerable.Repeat("?", valores.Count)) & ")"
 
                 If esboleta Then
@@ -86,14 +86,13 @@ Partial Public Class frmClientesConDeuda
                 End If
 
             End While
-            rderw.Close()
+            rdrLineas.Close()
 
             comprobanteBuscado = "tblClientes_Comprobantes"
             If esboleta Then
                 comprobanteBuscado = "tblClientes_Comprobantes_boletas"
             End If
-            Dim qrr As String = "SELECT * FROM " & comprobanteBuscado & " WHERE Num_Ticket=" & numventa
-            Dim rdr As DataTableReader = dbAcc.ConsultaBD_DataTableReader(qrr)
+            Dim rdr As DataTableReader = dbAcc.ConsultaBD_DataTableReader("SELECT * FROM " & comprobanteBuscado & " WHERE Num_Ticket=" & numventa)
             Dim q2 As String
             While rdr.Read
                 q2 = "INSERT INTO " & comprobanteBuscado & "(Num_Ticket, Fecha_Venta, Estado, [Efectivo Recibio], Vuelto, [Efectivo entregado], Total, [Total Recibio], Fecha_Reserva, Fecha_Entrega, [Total c/ Descuento], Descuento, Modificado, Modificando, Descuento_Modificado, Total_Modificado, Num_Ticket_Antiguo, Fecha_Entrega_Nueva, numlineaCliente, REM, Codigo_BD, Cliente_Vendedor, [N° factura], CUIT, legajomostrador, legajodespachante, Totalpagosdieta, chkFiscal, CorreoElectronico, ContactoCorreoElectronico, CorreoElectronicoAviso, CAE, VencimientoCAE, TipoFactura, PuntoVenta,codigoseguridad,tokendnitucuit)"
