@@ -64,12 +64,12 @@ Partial Public Class frmClientesConDeuda
         '' Carga datos del Motivo
         Dim txSql As String
 
-        Dim TotalCobrado As Double
-        TotalCobrado = 0
+        Dim TotalPendiente As Double
+        TotalPendiente = 0
         ' TieneDeuda returns the pending balance (total minus paid) through ByRef, which is why
-        ' TotalCobrado starts at 0.
-        Dim SiTieneDeuda = TieneDeuda(cliente_cobro_cod, TotalCobrado)
-        txtPendientePago.Text = FormatNumber(TotalCobrado, ct_dosDecimales)
+        ' TotalPendiente starts at 0.
+        TieneDeuda(cliente_cobro_cod, TotalPendiente)
+        txtPendientePago.Text = FormatNumber(TotalPendiente, ct_dosDecimales)
 
         txSql = ct_txSql_cobros_cliente & factura_cobro_num
         ' The paid filter is added only when both conditions hold. The filter value is inserted

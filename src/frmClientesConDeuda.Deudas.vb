@@ -10,7 +10,7 @@ Partial Public Class frmClientesConDeuda
     Friend WithEvents lblDll As Label
 
     Dim IdClienteDeuda As Long
-    Dim IdVentaOriginal As Long
+    Dim IdClienteSeleccionado As Long
     Dim cSource As New BindingSource
     Dim IdDeudaSeleccionada As Long
     Dim ValorTotalProducto As Double
@@ -123,7 +123,7 @@ Partial Public Class frmClientesConDeuda
         ' Selection state is cleared first, so header clicks and the send button leave the panels
         ' hidden.
         lblNomCliente.Text = ""
-        IdVentaOriginal = 0
+        IdClienteSeleccionado = 0
         IdClienteDeuda = 0
         frMotivos.Visible = False
         frPagos.Visible = False
@@ -152,8 +152,7 @@ Partial Public Class frmClientesConDeuda
             ValorTotalProducto = grid_Deudas.Rows(e.RowIndex).Cells("Valor_Total").Value
 
             lblNomCliente.Text = grid_Deudas.Rows(e.RowIndex).Cells("cliente").Value
-            ' IdVentaOriginal holds the customer id, which the filter below uses.
-            IdVentaOriginal = grid_Deudas.Rows(e.RowIndex).Cells("Id_Cliente").Value
+            IdClienteSeleccionado = grid_Deudas.Rows(e.RowIndex).Cells("Id_Cliente").Value
             IdClienteDeuda = grid_Deudas.Rows(e.RowIndex).Cells("Deuda").Value
 
             'Cargar datos del Grid de Deudas, en el COMBO de Motivos
@@ -163,7 +162,7 @@ Partial Public Class frmClientesConDeuda
             frMotivos.Visible = False
 
             ' This narrows the grid to every pending installment of the clicked customer.
-            Filtrar_DataGridView(CStr(IdVentaOriginal), "Id_Cliente", grid_Deudas)
+            Filtrar_DataGridView(CStr(IdClienteSeleccionado), "Id_Cliente", grid_Deudas)
 
             Call verDeuda_Pagada_items_Conmenu()
 

@@ -110,7 +110,7 @@ Partial Public Class frmClientesConDeuda
 
         ' A codCliente of zero or less leaves out the client filter, so every client's paid
         ' invoices are listed. It is the account number of the customer selected in the list.
-        Dim codCliente As Long = If(IdVentaOriginal > 0, Val(GLOBALES.oData.ConsultaBD_DataTable("SELECT cta_contable FROM Clientes WHERE id_Cliente = ?", IdVentaOriginal).Rows(0)(0).ToString), 0)
+        Dim codCliente As Long = If(IdClienteSeleccionado > 0, Val(GLOBALES.oData.ConsultaBD_DataTable("SELECT cta_contable FROM Clientes WHERE id_Cliente = ?", IdClienteSeleccionado).Rows(0)(0).ToString), 0)
         If codCliente > 0 Then strsql = strsql & " AND facturas.cta_cliente = " & codCliente
 
         strsql &= " ORDER BY facturas.fecha DESC"
@@ -146,10 +146,10 @@ Partial Public Class frmClientesConDeuda
             ' Una pequeña pausa extra de seguridad para que Windows libere los recursos del proceso
             Thread.Sleep(2000)
 
-            Dim procivacorreo = New Process()
-            procivacorreo.StartInfo.FileName = rutapreparacion
-            procivacorreo.Start()
-            procivacorreo.Dispose()
+            Dim procesoAsistente = New Process()
+            procesoAsistente.StartInfo.FileName = rutapreparacion
+            procesoAsistente.Start()
+            procesoAsistente.Dispose()
         End If
     End Sub
 

@@ -100,7 +100,7 @@ Partial Public Class frmClientesConDeuda
     ' The list, read anew, narrowed again to the selected customer beside the panel.
     Private Sub MostrarPanelDetalleHuecoGrid()
         CargarDeudas()
-        Filtrar_DataGridView(CStr(IdVentaOriginal), "Id_Cliente", grid_Deudas)
+        Filtrar_DataGridView(CStr(IdClienteSeleccionado), "Id_Cliente", grid_Deudas)
     End Sub
 
     ' The ticket printer and the ticket's texts, from the configuration.

@@ -11,7 +11,7 @@ Partial Public Class frmClientesConDeuda
     Dim mvarwidth As Double
     Dim mvarheight As Double
     Dim color As Utilidades.Colorear
-    Private _selecciones As String = My.Resources.winxpblue
+    Private _tablaFacturas As String = My.Resources.tablaFacturas
     Private tieneFactElect As Boolean = (My.Settings.FacturaElectronica <> 0)
     Private nroCuenta1 As Long = My.Settings.NroCuenta1
     Private cliente_caja As Long = My.Settings.cliente_caja
@@ -73,7 +73,7 @@ Partial Public Class frmClientesConDeuda
         'si el proveedor es SQLOLEDB o espia
         If LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.ProveedorSql) Or LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.proveedorEspia) Then
             Me.tieneFactElect = (My.Settings.FacturaElectronicaNorm <> 0)
-            Me._selecciones = My.Resources.tablaFacturasNuevo
+            Me._tablaFacturas = My.Resources.tablaFacturasNuevo
         End If
 
         'lanzo la ventana principal
@@ -117,7 +117,7 @@ Partial Public Class frmClientesConDeuda
         'si el proveedor es SQLOLEDB o espia
         If LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.ProveedorSql) Or LCase(Me.conexBD._conexion.ConnectionString).Contains(My.Resources.proveedorEspia) Then
             Me.tieneFactElect = (My.Settings.FacturaElectronicaNorm <> 0)
-            Me._selecciones = My.Resources.tablaFacturasNuevo
+            Me._tablaFacturas = My.Resources.tablaFacturasNuevo
         End If
         lanzarPrincipal()
     End Sub
@@ -139,7 +139,7 @@ Partial Public Class frmClientesConDeuda
     ' The view of the invoice table in use; with electronic invoicing, only the invoices sent.
     Private Sub CrearVista()
         Me.conexBD.Ejecutar("DROP VIEW IF EXISTS Vista_Facturas")
-        Me.conexBD.Ejecutar("CREATE VIEW Vista_Facturas AS SELECT * FROM " & Me._selecciones & If(Me.tieneFactElect, " WHERE SN = 'S'", ""))
+        Me.conexBD.Ejecutar("CREATE VIEW Vista_Facturas AS SELECT * FROM " & Me._tablaFacturas & If(Me.tieneFactElect, " WHERE SN = 'S'", ""))
     End Sub
 
     Sub lanzarPrincipal()

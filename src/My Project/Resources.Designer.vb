@@ -8,7 +8,7 @@ Namespace My.Resources
             Return ResourceManager.GetString(nombre)
         End Function
 
-        Friend ReadOnly Property winxpblue As String = Texto("winxpblue")
+        Friend ReadOnly Property tablaFacturas As String = Texto("tablaFacturas")
         Friend ReadOnly Property tablaFacturasNuevo As String = Texto("tablaFacturasNuevo")
         Friend ReadOnly Property ObtenerNameSpace As String = Texto("ObtenerNameSpace")
         Friend ReadOnly Property ProveedorSql As String = Texto("ProveedorSql")
