@@ -108,7 +108,7 @@ Partial Public Class frmClientesConDeuda
     ' The row at the binding's position cannot be hidden, so the position first moves to another
     ' row that is still shown.
     Private Sub OcultarFila(ByVal fila As DataGridViewRow)
-        Dim posicion = CType(BindingContext(grid_Deudas.DataSource), CurrencyManager)
+        Dim posicion = BindingContext(grid_Deudas.DataSource)
         If posicion.Position = fila.Index Then
             For Each otra As DataGridViewRow In grid_Deudas.Rows
                 If otra.Visible AndAlso otra.Index <> fila.Index Then posicion.Position = otra.Index : Exit For

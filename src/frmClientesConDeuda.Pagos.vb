@@ -27,7 +27,7 @@ Partial Public Class frmClientesConDeuda
                 Dim dblPendientePago As Double = CType(txtPendientePago.Text, Double)
                 If dblImporteNuevo < dblPendientePago Then
                     blnInsert = False
-                    Dim msgImporte As MsgBoxResult = MsgBox(DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 92), CType(vbOKCancel + vbQuestion, MsgBoxStyle), DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 93))
+                    Dim msgImporte As MsgBoxResult = MsgBox(DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 92), vbOKCancel + vbQuestion, DevolverTextoMensaje(TextosCuadrosDeDialogo(TD_ClientesConDeuda), 93))
                     If msgImporte = MsgBoxResult.Ok Then
                         blnInsert = True
                         blnRealizarPago = True
